@@ -70,9 +70,9 @@ Partial Public Class Form1
         'adding events dynamically for clueboard
         Dim l As Int32
         For l = 1 To 4
-            Me.Controls.Add(LV_GameBoard.Item(l))
-            AddHandler LV_GameBoard.Item(l).MouseEnter, AddressOf GameBoardOver
-            AddHandler LV_GameBoard.Item(l).MouseLeave, AddressOf GameBoardOut
+            Me.Controls.Add(LV_GameBoard(l))
+            AddHandler LV_GameBoard(l).MouseEnter, AddressOf GameBoardOver
+            AddHandler LV_GameBoard(l).MouseLeave, AddressOf GameBoardOut
         Next
         WhichBox()
     End Sub
@@ -211,10 +211,10 @@ Partial Public Class Form1
         TBArray2(1) = myarrday2
         TBArray2(2) = myarrmonth2
         'set gaming display screen array up
-        LV_GameBoard.Item(1) = ListView1
-        LV_GameBoard.Item(2) = ListView2
-        LV_GameBoard.Item(3) = ListView3
-        LV_GameBoard.Item(4) = ListView4
+        LV_GameBoard(1) = ListView1
+        LV_GameBoard(2) = ListView2
+        LV_GameBoard(3) = ListView3
+        LV_GameBoard(4) = ListView4
 
     End Sub
 

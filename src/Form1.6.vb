@@ -22,6 +22,40 @@ Partial Public Class Form1
     Dim ah As Date
     Dim at As Date
     Dim c As Date
+    Dim h As Date
+    Dim ai As Date
+    Dim i As Date
+    Dim aj As Date
+    Dim j As Date
+    Dim ak As Date
+    Dim k As Date
+    Dim al As Date
+    Dim l As Date
+    Dim am As Date
+    Dim an As Date
+    Dim now1 As Date
+    Dim now2 As Date
+    Dim q As Date
+    Dim aq As Date
+    Dim ar As Date
+    Dim t As Date
+    Dim au As Date
+    Dim u As Date
+    Dim av As Date
+    Dim v As Date
+    Dim aw As Date
+    Dim w As Date
+    Dim ax As Date
+    Dim PDate1 As Date
+    Dim PDate2 As Date
+    Dim PDate3 As Date
+    Dim PDate4 As Date
+    Dim PDate5 As Date
+    Dim EDate1 As Date
+    Dim EDate2 As Date
+    Dim EDate3 As Date
+    Dim EDate4 As Date
+    Dim EDate5 As Date
 
     Private Sub CB_Pointsmonth_SelectedIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles CB_Pointsmonth.SelectedIndexChanged
         Dim tempa As String

@@ -211,23 +211,23 @@ Partial Public Class Form1
     ''' Ansi converts strings to the system ANSI code page on the way in and back. Characters that
     ''' code page lacks do not survive the round trip.
     ''' </summary>
-    Private Declare Ansi Function DapiStart Lib "vzdapi.dll" (ByRef AppName As String) As Boolean
+    Private Declare Ansi Function DapiStart Lib "vzdapi.dll" (<MarshalAs(UnmanagedType.LPStr)> ByRef AppName As String) As Boolean
     ''' <summary>
     ''' Unlike the other entry points, this returns Integer rather than Boolean. Callers get the raw
     ''' value and must interpret it themselves.
     ''' </summary>
     Private Declare Ansi Function DapiStop Lib "vzdapi.dll" () As Integer
     Private Declare Ansi Function DapiIsVZThere Lib "vzdapi.dll" () As Boolean
-    Private Declare Ansi Function DapiGetText Lib "vzdapi.dll" (ByRef Buffer As String, ByVal length As Integer, ByVal Timeout As Integer) As String
+    Private Declare Ansi Function DapiGetText Lib "vzdapi.dll" (<MarshalAs(UnmanagedType.LPStr)> ByRef Buffer As String, ByVal length As Integer, ByVal Timeout As Integer) As String
     ''' <summary>
     ''' Like DapiStart, the text is passed ByRef and converted to ANSI. The Boolean result follows
     ''' the same nonzero-is-True rule.
     ''' </summary>
-    Private Declare Ansi Function DapiSpeak Lib "vzdapi.dll" (ByRef txt As String, ByVal Timeout As Integer) As Boolean
+    Private Declare Ansi Function DapiSpeak Lib "vzdapi.dll" (<MarshalAs(UnmanagedType.LPStr)> ByRef txt As String, ByVal Timeout As Integer) As Boolean
     ''' <summary>
     ''' Both strings go through the same ANSI conversion and may be written back after the call.
     ''' </summary>
-    Private Declare Ansi Function DapiESP Lib "vzdapi.dll" (ByRef Avatar As String, ByRef txt As String, ByVal Timeout As Integer) As Boolean
+    Private Declare Ansi Function DapiESP Lib "vzdapi.dll" (<MarshalAs(UnmanagedType.LPStr)> ByRef Avatar As String, <MarshalAs(UnmanagedType.LPStr)> ByRef txt As String, ByVal Timeout As Integer) As Boolean
     ''' <summary>
     ''' Declaring the handle as IntPtr keeps it the right width in both 32-bit and 64-bit processes.
     ''' GetWindow returns IntPtr.Zero when the window has no child of the requested kind, so the

@@ -546,8 +546,6 @@ Partial Public Class Form1
                 ReSort_Points()
             End If
 
-            RunBackUp()
-
             Select Case Points2Give
                 Case 0
                     LastScore = TB_Player.Text.ToString & " Didnt get any correct"
@@ -558,6 +556,8 @@ Partial Public Class Form1
                 Case 4
                     LastScore = TB_Player.Text.ToString & " Got all 4 correct and gains 50 points !!"
             End Select
+            ' The backup follows the new score, so Recover can repeat it.
+            RunBackUp()
 
             Dim s9 As String
             s9 = LastScore.ToString

@@ -112,6 +112,8 @@ Partial Public Class Form1
 
         'load settings from file
         RTB_Settings.LoadFile(recoverpath & "\GetAClueHost.hsf", RichTextBoxStreamType.PlainText)
+        ' A final line feed keeps the last setting line terminated, as the matches below expect.
+        RTB_Settings.AppendText(vbLf)
         ' Every setting line follows a line feed because the title line comes first. position+1
         ' skips that line feed, so the whole "Text Speed = n" line goes to MakeNumber.
         position = InStr(RTB_Settings.Text, vbLf & "Text Speed = ")
@@ -264,6 +266,8 @@ Partial Public Class Form1
 
             'load points from file
             RTB_Points.LoadFile(filename, RichTextBoxStreamType.PlainText)
+            ' A final line feed keeps the last entry terminated, as the parser below expects.
+            RTB_Points.AppendText(vbLf)
 
             'check to see if unsupported points version
             isround = InStr(1, RTB_Points.Text, "============Round Points===============")

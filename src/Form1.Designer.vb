@@ -415,6 +415,7 @@ Partial Public Class Form1
         Me.RTB_Points.Size = New System.Drawing.Size(72, 64)
         Me.RTB_Points.TabIndex = 8
         Me.RTB_Points.Text = ""
+        Me.RTB_Points.WordWrap = False
         '
         'NUD_pointschange
         '
@@ -802,6 +803,7 @@ Partial Public Class Form1
         Me.RTB_FileTemp.Size = New System.Drawing.Size(88, 24)
         Me.RTB_FileTemp.TabIndex = 72
         Me.RTB_FileTemp.Text = ""
+        Me.RTB_FileTemp.WordWrap = False
         '
         'Button_AskForRegs
         '
@@ -1012,6 +1014,7 @@ Partial Public Class Form1
         Me.RTB_Settings.Size = New System.Drawing.Size(88, 24)
         Me.RTB_Settings.TabIndex = 72
         Me.RTB_Settings.Text = ""
+        Me.RTB_Settings.WordWrap = False
         '
         'MainMenu1
         '

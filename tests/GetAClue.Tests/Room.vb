@@ -25,6 +25,11 @@ Public Module Room
         Directory.CreateDirectory(folder)
         Environment.CurrentDirectory = folder
         File.WriteAllText("vzchat.txt", "Welcome to the room" & vbLf)
+        ResetShared()
+    End Sub
+
+    ''' <summary>The game's shared state as a new process has it.</summary>
+    Public Sub ResetShared()
         For Each a As Array In New Array() {Form1.AlreadyWon, Form1.myarround, Form1.myarround2, Form1.myarrday, Form1.myarrday2,
                                             Form1.myarrmonth, Form1.myarrmonth2, Form1.GetText, Form1.GetTextPick, Form1.RoundNames,
                                             Form1.RoundPick, Form1.LastClue, Form1.MacroArray}
@@ -36,29 +41,30 @@ Public Module Room
         Form1.LastScore = ""
     End Sub
 
-    ''' <summary>Starts the window as Main does, with 0.1 s between chat lines.</summary>
-    Public Function OpenHost() As Form1
-        Dim host As New Form1
-        host.Show()
-        host.delay_num.SelectedIndex = 0
-        Return host
-    End Function
-
-    ''' <summary>
-    ''' In a new room, runs the test body on a started window, then closes the window as a user
-    ''' does, answering Yes.
-    ''' </summary>
+    ''' <summary>In a new room, runs the test body on a started window with 0.1 s between chat lines.</summary>
     Public Sub Play(ByVal body As Action(Of Form1))
         OnUi(Sub()
                  NewRoom()
-                 Dim host As Form1 = OpenHost()
-                 Try
-                     body(host)
-                 Finally
-                     Answering(Sub() host.Close())
-                     host.Dispose()
-                 End Try
+                 Reopen(Sub(host)
+                            host.delay_num.SelectedIndex = 0
+                            body(host)
+                        End Sub)
              End Sub)
+    End Sub
+
+    ''' <summary>
+    ''' Starts the window as Main does in the current room, runs the body, then closes the window
+    ''' as a user does, answering Yes.
+    ''' </summary>
+    Public Sub Reopen(ByVal body As Action(Of Form1))
+        Dim host As New Form1
+        host.Show()
+        Try
+            body(host)
+        Finally
+            Answering(Sub() host.Close())
+            host.Dispose()
+        End Try
     End Sub
 
     Public Function Chat() As String
@@ -69,9 +75,61 @@ Public Module Room
         File.AppendAllText("vzchat.txt", String.Join(vbLf, lines) & vbLf)
     End Sub
 
+    ''' <summary>What the chat gained while the action ran.</summary>
+    Public Function Said(ByVal action As Action) As String
+        Dim before As Integer = Chat().Length
+        action()
+        Return Chat().Substring(before)
+    End Function
+
+    Public ReadOnly Board As String()() = {
+        New String() {"Plum", "Scarlet", "Green", "Mustard", "Peacock", "White", "Orchid"},
+        New String() {"Body", "Black", "Dove", "Fox", "Hare", "Lamb", "Wolf"},
+        New String() {"Hall", "Study", "Lounge", "Library", "Kitchen", "Cellar", "Attic"},
+        New String() {"Rope", "Knife", "Pipe", "Wrench", "Candle", "Pistol", "Poison"}}
+
+    ''' <summary>Types each category into Settings > Edit Game Board, Update, then Exit.</summary>
+    Public Sub FillBoard(ByVal host As Form1, ByVal rows As String()())
+        host.MI_EditGameBoard.PerformClick()
+        For c As Integer = 0 To 3
+            host.CB_Clues.SelectedIndex = c
+            host.TB_GameBoard.Text = String.Join(vbCrLf, rows(c))
+            host.Button_UpdateBoard.PerformClick()
+        Next
+        host.Button_ExitGameBoard.PerformClick()
+    End Sub
+
+    ''' <summary>Each board list's entries, or with column 1 their clue marks.</summary>
+    Public Function Shown(ByVal host As Form1, Optional ByVal column As Integer = 0) As String()()
+        Return {host.ListView1, host.ListView2, host.ListView3, host.ListView4}.Select(
+            Function(lv) lv.Items.Cast(Of ListViewItem).Select(Function(i) i.SubItems(column).Text).ToArray()).ToArray()
+    End Function
+
+    ''' <summary>Start, then the players ESP "$" and Get Regs registers them.</summary>
+    Public Sub StartWith(ByVal host As Form1, ByVal ParamArray players() As String)
+        host.Button_Start.PerformClick()
+        Say(players.Select(Function(p) "ESP from " & p & ": $").ToArray())
+        host.Button_GetRegs.PerformClick()
+    End Sub
+
+    ''' <summary>The entry of each category marked as the answer, as the host sees it.</summary>
+    Public Function Answer(ByVal host As Form1) As String()
+        Dim marks As String()() = Shown(host, 1)
+        Return Enumerable.Range(0, 4).Select(Function(c) Shown(host)(c)(Array.IndexOf(marks(c), "answer"))).ToArray()
+    End Function
+
+    ''' <summary>The called player says the guess aloud; Get reads it, Check scores it.</summary>
+    Public Function Guess(ByVal host As Form1, ByVal picks() As String) As List(Of String)
+        Say(host.TB_Player.Text & ": " & picks(0) & " killed " & picks(1) & " in " & picks(2) & " with the " & picks(3))
+        Return Answering(Sub()
+                             host.Button_GetGuess.PerformClick()
+                             host.Button_CheckGuess.PerformClick()
+                         End Sub)
+    End Function
+
     ''' <summary>
-    ''' Runs the action while message boxes are answered with the button named by reply and file
-    ''' dialogs are given fileName; returns the texts of the message boxes shown.
+    ''' Runs the action while message boxes are answered with reply and file dialogs are given
+    ''' fileName; returns the texts of the message boxes shown.
     ''' </summary>
     Public Function Answering(ByVal action As Action, Optional ByVal reply As DialogResult = DialogResult.Yes, Optional ByVal fileName As String = Nothing) As List(Of String)
         Dim seen As New List(Of String)

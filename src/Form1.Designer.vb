@@ -713,6 +713,7 @@ Partial Public Class Form1
         '
         'Button_NeedsToAnswer
         '
+        Me.Button_NeedsToAnswer.ContextMenu = Me.CM_TieBreaker
         Me.Button_NeedsToAnswer.Enabled = False
         Me.Button_NeedsToAnswer.Font = New System.Drawing.Font("Microsoft Sans Serif", 7.0!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
         Me.Button_NeedsToAnswer.Location = New System.Drawing.Point(8, 16)

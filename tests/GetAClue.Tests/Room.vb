@@ -1,21 +1,34 @@
 ''' <summary>
 ''' Runs the host as a user does: a real Form1 on a UI thread of its own, the chat stand-in's
 ''' transcript (vzchat.txt) in a fresh working folder, and each modal message box or file dialog
-''' answered by a timer on that thread.
+''' answered by a timer on that thread (Yes, unless a test says otherwise).
 ''' </summary>
 Public Module Room
+    <ThreadStatic> Private Reply As DialogResult
+    <ThreadStatic> Private FileToGive As String
+    <ThreadStatic> Private Seen As List(Of String)
+    <ThreadStatic> Private Handled As HashSet(Of Form)
+
     Public Sub OnUi(ByVal body As Action)
         Dim failure As Exception = Nothing
         Dim ui As New Thread(Sub()
+                                 Handled = New HashSet(Of Form)
+                                 Dim timer As New System.Windows.Forms.Timer
+                                 timer.Interval = 50
+                                 AddHandler timer.Tick, AddressOf AnswerDialogs
+                                 timer.Start()
                                  Try
-                                     body()
+                                     Answering(body)
                                  Catch ex As Exception
                                      failure = ex
+                                 Finally
+                                     timer.Dispose()
                                  End Try
                              End Sub)
+        ui.IsBackground = True
         ui.SetApartmentState(ApartmentState.STA)
         ui.Start()
-        ui.Join()
+        If Not ui.Join(TimeSpan.FromMinutes(2)) Then Throw New TimeoutException("The window stopped answering")
         If failure IsNot Nothing Then Runtime.ExceptionServices.ExceptionDispatchInfo.Capture(failure).Throw()
     End Sub
 
@@ -112,6 +125,13 @@ Public Module Room
         host.Button_GetRegs.PerformClick()
     End Sub
 
+    ''' <summary>A started game: the board filled and said, the players registered.</summary>
+    Public Sub GameWith(ByVal host As Form1, ByVal ParamArray players() As String)
+        FillBoard(host, Board)
+        StartWith(host, players)
+        host.Button_SayBoard.PerformClick()
+    End Sub
+
     ''' <summary>The entry of each category marked as the answer, as the host sees it.</summary>
     Public Function Answer(ByVal host As Form1) As String()
         Dim marks As String()() = Shown(host, 1)
@@ -132,38 +152,36 @@ Public Module Room
     ''' fileName; returns the texts of the message boxes shown.
     ''' </summary>
     Public Function Answering(ByVal action As Action, Optional ByVal reply As DialogResult = DialogResult.Yes, Optional ByVal fileName As String = Nothing) As List(Of String)
-        Dim seen As New List(Of String)
-        Dim handled As New HashSet(Of Form)
-        Dim timer As New System.Windows.Forms.Timer
-        timer.Interval = 50
-        AddHandler timer.Tick, Sub()
-                                   For Each f As Form In Application.OpenForms.Cast(Of Form).ToList()
-                                       If handled.Contains(f) OrElse Not f.Visible Then Continue For
-                                       If f.GetType().Name = "MessageBoxForm" Then
-                                           handled.Add(f)
-                                           seen.Add(CStr(f.GetType().GetField("msgbox_text", BindingFlags.NonPublic Or BindingFlags.Instance).GetValue(f)))
-                                           f.DialogResult = reply
-                                       ElseIf fileName IsNot Nothing AndAlso Not TypeOf f Is Form1 Then
-                                           Dim all As List(Of Control) = Flatten(f)
-                                           Dim box = all.OfType(Of ComboBox).FirstOrDefault(Function(c) c.GetType() Is GetType(ComboBox) AndAlso c.DropDownStyle = ComboBoxStyle.DropDown)
-                                           Dim ok = all.OfType(Of Button).FirstOrDefault(Function(b) b.Text.Replace("&", "") = "Open" OrElse b.Text.Replace("&", "") = "Save")
-                                           If box IsNot Nothing AndAlso ok IsNot Nothing Then
-                                               handled.Add(f)
-                                               box.Text = fileName
-                                               ok.PerformClick()
-                                           End If
-                                       End If
-                                   Next
-                               End Sub
-        timer.Start()
+        Dim outerReply As DialogResult = Room.Reply, outerFile As String = FileToGive, outerSeen As List(Of String) = Seen
+        Dim mine As New List(Of String)
+        Room.Reply = reply : FileToGive = fileName : Seen = mine
         Try
             action()
         Finally
-            timer.Stop()
-            timer.Dispose()
+            Room.Reply = outerReply : FileToGive = outerFile : Seen = outerSeen
         End Try
-        Return seen
+        Return mine
     End Function
+
+    Private Sub AnswerDialogs(ByVal sender As Object, ByVal e As EventArgs)
+        For Each f As Form In Application.OpenForms.Cast(Of Form).ToList()
+            If Not f.Visible OrElse Handled.Contains(f) Then Continue For
+            If f.GetType().Name = "MessageBoxForm" Then
+                Handled.Add(f)
+                Seen.Add(CStr(f.GetType().GetField("msgbox_text", BindingFlags.NonPublic Or BindingFlags.Instance).GetValue(f)))
+                f.DialogResult = Reply
+            ElseIf FileToGive IsNot Nothing AndAlso Not TypeOf f Is Form1 Then
+                Dim all As List(Of Control) = Flatten(f)
+                Dim box = all.OfType(Of ComboBox).FirstOrDefault(Function(c) c.GetType() Is GetType(ComboBox) AndAlso c.DropDownStyle = ComboBoxStyle.DropDown)
+                Dim ok = all.OfType(Of Button).FirstOrDefault(Function(b) b.Text.Replace("&", "") = "Open" OrElse b.Text.Replace("&", "") = "Save")
+                If box IsNot Nothing AndAlso ok IsNot Nothing Then
+                    Handled.Add(f)
+                    box.Text = FileToGive
+                    ok.PerformClick()
+                End If
+            End If
+        Next
+    End Sub
 
     Private Function Flatten(ByVal parent As Control) As List(Of Control)
         Dim all As New List(Of Control)

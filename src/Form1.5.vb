@@ -436,7 +436,8 @@ Partial Public Class Form1
 
                 'load Score into the rtb_Points
                 rtb_pointsday.AppendText(tb_pointsmanual.Text)
-                rtb_pointsday.AppendText(vbCrLf)
+                ' A plain line feed: Mono's box keeps a carriage return, which would be said with each line.
+                rtb_pointsday.AppendText(vbLf)
 
             End If
 
@@ -475,7 +476,8 @@ Partial Public Class Form1
 
                 'load Score into the rtb_Points
                 rtb_pointsmonth.AppendText(tb_pointsmanual.Text)
-                rtb_pointsmonth.AppendText(vbCrLf)
+                ' A plain line feed: Mono's box keeps a carriage return, which would be said with each line.
+                rtb_pointsmonth.AppendText(vbLf)
 
             End If
 

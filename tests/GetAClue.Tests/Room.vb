@@ -132,6 +132,19 @@ Public Module Room
         host.Button_SayBoard.PerformClick()
     End Sub
 
+    ''' <summary>Types the player into the points box and adds the points with Add.</summary>
+    Public Sub AddPoints(ByVal host As Form1, ByVal player As String, ByVal points As Integer)
+        host.tb_pointsmanual.Text = player
+        host.NUD_manualadd.Value = points
+        host.Button_addpoints.PerformClick()
+    End Sub
+
+    ''' <summary>The first entry of each category that has no clue mark (so never the answer).</summary>
+    Public Function Unmarked(ByVal host As Form1) As String()
+        Dim marks As String()() = Shown(host, 1)
+        Return Enumerable.Range(0, 4).Select(Function(c) Board(c)(Array.IndexOf(marks(c), ""))).ToArray()
+    End Function
+
     ''' <summary>The entry of each category marked as the answer, as the host sees it.</summary>
     Public Function Answer(ByVal host As Form1) As String()
         Dim marks As String()() = Shown(host, 1)

@@ -71,12 +71,6 @@ Public Class SavedFilesTests
              End Sub)
     End Sub
 
-    Friend Shared Sub AddPoints(ByVal host As Form1, ByVal player As String, ByVal points As Integer)
-        host.tb_pointsmanual.Text = player
-        host.NUD_manualadd.Value = points
-        host.Button_addpoints.PerformClick()
-    End Sub
-
     <Fact>
     Public Sub TheGameBoardIsSavedToAFileAndLoadedBack()
         Play(Sub(host)

@@ -3,9 +3,9 @@ Public Class TieBreakerTests
     Private Shared Sub OpenTieBreaker(ByVal host As Form1, ByVal ParamArray ticked() As String)
         StartWith(host, "Alice", "Bob", "Carl")
         host.Button_pointsday.PerformClick()
-        SavedFilesTests.AddPoints(host, "Alice", 3)
-        SavedFilesTests.AddPoints(host, "Bob", 2)
-        SavedFilesTests.AddPoints(host, "Carl", 1)
+        AddPoints(host, "Alice", 3)
+        AddPoints(host, "Bob", 2)
+        AddPoints(host, "Carl", 1)
         host.Button_TieBreaker.PerformClick()
         For i As Integer = 0 To host.CheckedListBox1.Items.Count - 1
             host.CheckedListBox1.SetItemChecked(i, ticked.Contains(CStr(host.CheckedListBox1.Items(i)).Substring(4)))

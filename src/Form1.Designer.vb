@@ -347,7 +347,7 @@ Partial Public Class Form1
         '
         'Button_changepoints
         '
-        Me.Button_changepoints.Font = New System.Drawing.Font("Microsoft Sans Serif", 7.0!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        Me.Button_changepoints.Font = New System.Drawing.Font("Microsoft Sans Serif", 6.0!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
         Me.Button_changepoints.Location = New System.Drawing.Point(64, 184)
         Me.Button_changepoints.Name = "Button_changepoints"
         Me.Button_changepoints.Size = New System.Drawing.Size(48, 18)
@@ -356,7 +356,7 @@ Partial Public Class Form1
         '
         'Button_addpoints
         '
-        Me.Button_addpoints.Font = New System.Drawing.Font("Microsoft Sans Serif", 7.0!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        Me.Button_addpoints.Font = New System.Drawing.Font("Microsoft Sans Serif", 6.0!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
         Me.Button_addpoints.Location = New System.Drawing.Point(64, 224)
         Me.Button_addpoints.Name = "Button_addpoints"
         Me.Button_addpoints.Size = New System.Drawing.Size(48, 18)
@@ -647,7 +647,7 @@ Partial Public Class Form1
         '
         'Button_ExitTie
         '
-        Me.Button_ExitTie.Font = New System.Drawing.Font("Microsoft Sans Serif", 7.0!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        Me.Button_ExitTie.Font = New System.Drawing.Font("Microsoft Sans Serif", 6.0!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
         Me.Button_ExitTie.Location = New System.Drawing.Point(104, 224)
         Me.Button_ExitTie.Name = "Button_ExitTie"
         Me.Button_ExitTie.Size = New System.Drawing.Size(48, 16)
@@ -656,7 +656,7 @@ Partial Public Class Form1
         '
         'Button_StartTie
         '
-        Me.Button_StartTie.Font = New System.Drawing.Font("Microsoft Sans Serif", 7.0!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        Me.Button_StartTie.Font = New System.Drawing.Font("Microsoft Sans Serif", 6.0!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
         Me.Button_StartTie.Location = New System.Drawing.Point(8, 224)
         Me.Button_StartTie.Name = "Button_StartTie"
         Me.Button_StartTie.Size = New System.Drawing.Size(48, 16)
@@ -667,7 +667,7 @@ Partial Public Class Form1
         '
         Me.Button_GetNumbers.ContextMenu = Me.CM_AutoFill
         Me.Button_GetNumbers.Enabled = False
-        Me.Button_GetNumbers.Font = New System.Drawing.Font("Microsoft Sans Serif", 7.0!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        Me.Button_GetNumbers.Font = New System.Drawing.Font("Microsoft Sans Serif", 6.0!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
         Me.Button_GetNumbers.Location = New System.Drawing.Point(8, 48)
         Me.Button_GetNumbers.Name = "Button_GetNumbers"
         Me.Button_GetNumbers.Size = New System.Drawing.Size(64, 16)
@@ -686,7 +686,7 @@ Partial Public Class Form1
         'Button_PickNumber
         '
         Me.Button_PickNumber.Enabled = False
-        Me.Button_PickNumber.Font = New System.Drawing.Font("Microsoft Sans Serif", 7.0!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        Me.Button_PickNumber.Font = New System.Drawing.Font("Microsoft Sans Serif", 6.0!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
         Me.Button_PickNumber.Location = New System.Drawing.Point(72, 48)
         Me.Button_PickNumber.Name = "Button_PickNumber"
         Me.Button_PickNumber.Size = New System.Drawing.Size(80, 16)
@@ -704,7 +704,7 @@ Partial Public Class Form1
         'Button_ListWhoCanAnswer
         '
         Me.Button_ListWhoCanAnswer.Enabled = False
-        Me.Button_ListWhoCanAnswer.Font = New System.Drawing.Font("Microsoft Sans Serif", 7.0!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        Me.Button_ListWhoCanAnswer.Font = New System.Drawing.Font("Microsoft Sans Serif", 6.0!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
         Me.Button_ListWhoCanAnswer.Location = New System.Drawing.Point(8, 32)
         Me.Button_ListWhoCanAnswer.Name = "Button_ListWhoCanAnswer"
         Me.Button_ListWhoCanAnswer.Size = New System.Drawing.Size(144, 16)
@@ -715,7 +715,7 @@ Partial Public Class Form1
         '
         Me.Button_NeedsToAnswer.ContextMenu = Me.CM_TieBreaker
         Me.Button_NeedsToAnswer.Enabled = False
-        Me.Button_NeedsToAnswer.Font = New System.Drawing.Font("Microsoft Sans Serif", 7.0!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        Me.Button_NeedsToAnswer.Font = New System.Drawing.Font("Microsoft Sans Serif", 6.0!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
         Me.Button_NeedsToAnswer.Location = New System.Drawing.Point(8, 16)
         Me.Button_NeedsToAnswer.Name = "Button_NeedsToAnswer"
         Me.Button_NeedsToAnswer.Size = New System.Drawing.Size(144, 16)
@@ -724,7 +724,7 @@ Partial Public Class Form1
         '
         'Button_ReSetTie
         '
-        Me.Button_ReSetTie.Font = New System.Drawing.Font("Microsoft Sans Serif", 7.0!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        Me.Button_ReSetTie.Font = New System.Drawing.Font("Microsoft Sans Serif", 6.0!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
         Me.Button_ReSetTie.Location = New System.Drawing.Point(56, 224)
         Me.Button_ReSetTie.Name = "Button_ReSetTie"
         Me.Button_ReSetTie.Size = New System.Drawing.Size(48, 16)

@@ -38,6 +38,8 @@ Partial Public Class Form1
             Dim Count4 As Integer = 1
             Dim Count1 As Integer
 
+            ' Lines typed under Mono end in a bare line feed: every line ends in CrLf before parsing.
+            TB_GameBoard.Text = Replace(Replace(TB_GameBoard.Text, vbCrLf, vbLf), vbLf, vbCrLf)
             ' Blank lines are collapsed first so they do not become empty entries.
             Do While InStr(TB_GameBoard.Text, vbCrLf & vbCrLf) > 0
                 TB_GameBoard.Text = Replace(TB_GameBoard.Text, vbCrLf & vbCrLf, vbCrLf)

@@ -101,12 +101,15 @@ Public Module Room
         New String() {"Hall", "Study", "Lounge", "Library", "Kitchen", "Cellar", "Attic"},
         New String() {"Rope", "Knife", "Pipe", "Wrench", "Candle", "Pistol", "Poison"}}
 
-    ''' <summary>Types each category into Settings > Edit Game Board, Update, then Exit.</summary>
+    ''' <summary>
+    ''' Types each category into Settings > Edit Game Board (Enter gives a bare line feed under
+    ''' Mono), Update, then Exit.
+    ''' </summary>
     Public Sub FillBoard(ByVal host As Form1, ByVal rows As String()())
         host.MI_EditGameBoard.PerformClick()
         For c As Integer = 0 To 3
             host.CB_Clues.SelectedIndex = c
-            host.TB_GameBoard.Text = String.Join(vbCrLf, rows(c))
+            host.TB_GameBoard.Text = String.Join(vbLf, rows(c))
             host.Button_UpdateBoard.PerformClick()
         Next
         host.Button_ExitGameBoard.PerformClick()

@@ -688,7 +688,9 @@ Partial Public Class Form1
     End Sub
 
     Private Sub GameBoardOut(ByVal sender As Object, ByVal e As EventArgs)
-        If CB_MouseOverClue.Checked Then
+        ' Under Mono, growing and raising the list under the pointer reports a leave: the list
+        ' stays grown while the pointer is still over it.
+        If CB_MouseOverClue.Checked AndAlso Not CType(sender, Control).ClientRectangle.Contains(CType(sender, Control).PointToClient(Cursor.Position)) Then
             Dim listselect As String
             listselect = CType(sender, Control).Name
             Select Case listselect

@@ -191,14 +191,16 @@ Partial Public Class Form1
             End If
         End If
 
-        ' GamePoints with NameCaller gives the large layout, and GamePoints alone gives the normal
-        ' one. Without GamePoints, the basic layout is used whatever NameCaller says.
+        ' As in the View menu: GamePoints with NameCaller gives the large layout, either one alone
+        ' gives the normal one, and neither gives the basic layout.
         If MI_GamePoints.Checked Then
             If MI_NameCaller.Checked Then
                 GoSuperSize()
             Else
                 GoNormalSize()
             End If
+        ElseIf MI_NameCaller.Checked Then
+            GoNormalSize()
         Else
             GoBasic()
         End If

@@ -1,6 +1,6 @@
 Public Class WindowTests
     <Fact>
-    Public Sub TheViewsResizeTheWindowAndTheBoardListsGrowOnMouseOver()
+    Public Sub TheViewsResizeTheWindowComeBackOnTheNextStartAndTheBoardListsGrowOnMouseOver()
         Play(Sub(host)
                  host.MI_ViewBasic.PerformClick()
                  Assert.Equal(host.GB_BasicSize.Size, host.ClientSize)
@@ -9,7 +9,6 @@ Public Class WindowTests
                  Assert.Equal(host.GB_NormalSize.Size, host.ClientSize)
                  host.MI_NameCaller.PerformClick()
                  Assert.Equal(host.GB_SuperSize.Size, host.ClientSize)
-                 Assert.Contains("NameCaller View = True", File.ReadAllLines("GetAClueHost.hsf"))
                  Dim raise = Sub(name As String, lv As ListView) GetType(Control).GetMethod(name, BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(lv, {EventArgs.Empty})
                  Cursor.Position = host.ListView2.PointToScreen(New Drawing.Point(10, 40))
                  raise("OnMouseEnter", host.ListView2)
@@ -19,7 +18,14 @@ Public Class WindowTests
                  Cursor.Position = host.ListView2.PointToScreen(New Drawing.Point(10, host.ListView2.Height + 20))
                  raise("OnMouseLeave", host.ListView2)
                  Assert.Equal(host.ClueSize1.Size, host.ListView2.Size)
+                 host.MI_GamePoints.PerformClick()
              End Sub)
+        OnUi(Sub() Reopen(Sub(again)
+                              Assert.True(again.MI_NameCaller.Checked)
+                              Assert.False(again.MI_ViewBasic.Checked)
+                              Assert.Equal(again.GB_NormalSize.Size, again.ClientSize)
+                          End Sub))
+        Assert.Contains("NameCaller View = True", File.ReadAllLines("GetAClueHost.hsf"))
     End Sub
 
     <Fact>

@@ -28,7 +28,12 @@ Public Module Room
         ui.IsBackground = True
         ui.SetApartmentState(ApartmentState.STA)
         ui.Start()
-        If Not ui.Join(TimeSpan.FromMinutes(2)) Then Throw New TimeoutException("The window stopped answering")
+        If Not ui.Join(TimeSpan.FromMinutes(2)) Then
+            ' The window is closed (Reopen's Finally) before the next test opens one of its own.
+            ui.Abort()
+            ui.Join(TimeSpan.FromSeconds(30))
+            Throw New TimeoutException("The window stopped answering")
+        End If
         If failure IsNot Nothing Then Runtime.ExceptionServices.ExceptionDispatchInfo.Capture(failure).Throw()
     End Sub
 

@@ -66,11 +66,15 @@ Public Class TurnTests
     <Fact>
     Public Sub PrivateCluesGoByEspPublicCluesToTheRoomAndNoAnswerIsHandedOut()
         Play(Sub(host)
-                 GameWith(host, Enumerable.Range(1, 25).Select(Function(n) "P" & n).ToArray())
+                 GameWith(host, "Alice", "Bob", "Carl")
                  host.NUD_GiveFreeFor.Value = 0
+                 Dim callNext = Sub()
+                                    If host.LB_LeftToCall.Items.Count = 0 Then Answering(Sub() host.Button_CallPlayer.PerformClick())
+                                    host.Button_CallPlayer.PerformClick()
+                                End Sub
                  Dim clues As New List(Of String)
                  For turn As Integer = 1 To 24
-                     host.Button_CallPlayer.PerformClick()
+                     callNext()
                      Dim lines As String = Said(Sub() If turn Mod 2 = 0 Then host.Button_DiceRoll2.PerformClick() Else host.Button_DiceRoll1.PerformClick())
                      Dim given As String = If(turn Mod 2 = 0, "Host: The Clue is ", "ESP to " & host.TB_Player.Text & ": Your clue is ")
                      Assert.Contains(given, lines)
@@ -80,7 +84,7 @@ Public Class TurnTests
                  Assert.Empty(clues.Intersect(Answer(host)))
                  Assert.Equal("0", host.StatusBar1.Panels(9).Text)
                  Assert.Equal(12, Shown(host, 1).Sum(Function(row) row.Count(Function(m) m = "public")))
-                 host.Button_CallPlayer.PerformClick()
+                 callNext()
                  Dim asked As List(Of String) = Nothing
                  Dim said1 As String = Said(Sub() asked = Answering(Sub() host.Button_DiceRoll1.PerformClick()))
                  Assert.Equal({"There are no clues left to give out, do you want to clear the Private Clues?"}, asked)

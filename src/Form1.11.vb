@@ -274,9 +274,10 @@ Partial Public Class Form1
                     End If
                     If CurrentLoop > 0 Then
                         StartofLine = InStr(CurrentLoop, RichTextBox1.Text, ": ") + 2
-                        ' Relies on the guess line ending with a line feed. The guess runs from
-                        ' after the first ": " up to that line feed.
+                        ' The guess runs from after the first ": " up to the line feed that ends
+                        ' the line, or to the end of the text when the line has none.
                         EndofLine = InStr(StartofLine, RichTextBox1.Text, ControlChars.Lf)
+                        If EndofLine = 0 Then EndofLine = RichTextBox1.TextLength + 1
                         If ESPGuess = True Then
                             Found = CheckValidESPGuess(Mid(RichTextBox1.Text, StartofLine, EndofLine - StartofLine))
                         Else

@@ -94,14 +94,16 @@ Partial Public Class Form1
                     AfterSlot = HostPreviousOcurf
                     ' This walks forward newline by newline until HostPreviousOcurf is the last
                     ' newline before HostFirstOcur. That newline marks the start of the echoed
-                    ' line.
+                    ' line; with none before it, the echo is the first line. With no newline after
+                    ' it, the echoed line runs to the end of the text.
                     While AfterSlot < HostFirstOcur
                         AfterSlot = InStr(HostPreviousOcurf + 1, RichTextBox1.Text, Chr(10))
+                        If AfterSlot = 0 Then AfterSlot = RichTextBox1.TextLength + 1
                         If AfterSlot < HostFirstOcur Then
                             HostPreviousOcurf = AfterSlot
                         End If
                     End While
-                    AfterSlot = InStr(HostPreviousOcurf, RichTextBox1.Text, ": ")
+                    AfterSlot = InStr(HostPreviousOcurf + 1, RichTextBox1.Text, ": ")
                     hostname = Mid(RichTextBox1.Text, HostPreviousOcurf + 1, AfterSlot - HostPreviousOcurf - 1)
 
                 End If
@@ -356,12 +358,14 @@ Partial Public Class Form1
                 ' from Bob: 42" this gives Avatar = "Bob".
                 Avatar = Mid(RichTextBox1.Text, i + 9, ColonPos - i - 9)
                 ' This moves NewStart to the end of this ESP line. When no further newline exists
-                ' it becomes 0, which ends the outer loop.
+                ' the line runs to the end of the text, and NewStart past it ends the outer loop.
                 NewStart = InStr(ColonPos, RichTextBox1.Text, Chr(10))
-                Q2 = Mid(RichTextBox1.Text, ColonPos + 2, NewStart - ColonPos - 2)
+                If NewStart = 0 Then NewStart = RichTextBox1.TextLength + 1
+                Q2 = Mid(RichTextBox1.Text, ColonPos + 2, Math.Max(0, NewStart - ColonPos - 2))
                 ' Non-digits are stripped, so "4x2" becomes 42. Only results from 1 to 100 are
-                ' kept, and text with no digits gives 0, which is dropped.
-                NumericGuess = CInt(MakeNumber(Q2))
+                ' kept: text with no digits gives 0, and a number too long for an Integer counts
+                ' as 101, so both are dropped.
+                NumericGuess = CInt(Math.Min(Val(MakeNumber(Q2)), 101))
                 If NumericGuess > 0 And NumericGuess < 101 Then
                     ' A repeated ESP from the same avatar overwrites that avatar's slot, so only
                     ' the last number each avatar sent in this text is used.

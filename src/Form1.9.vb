@@ -127,8 +127,10 @@ Partial Public Class Form1
                         '----------------------------------------------------------------
                         ' GRAB THE DapiESP FROM MSGTYPE NAME
                         '----------------------------------------------------------------
+                        ' With no line feed left, the message runs to the end of the grabbed text.
                         txtStartPos = InStr(ESPPolicyScriptNamePos, RichTextBox1.Text, vbLf, CompareMethod.Binary)
-                        ESPFROMMsgTypeName = Mid(RichTextBox1.Text, ESPPolicyScriptNamePos + 2, txtStartPos - (ESPPolicyScriptNamePos + 2))
+                        If txtStartPos = 0 Then txtStartPos = RichTextBox1.TextLength + 1
+                        ESPFROMMsgTypeName = Mid(RichTextBox1.Text, ESPPolicyScriptNamePos + 2, Math.Max(0, txtStartPos - (ESPPolicyScriptNamePos + 2)))
 
                         '----------------------------------------------------------------
                         ' GRAB AVIE CARD IF REG WAS SUBMITTED

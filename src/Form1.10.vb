@@ -10,7 +10,8 @@ Partial Public Class Form1
         GB_EditGameBoard.BringToFront()
         GB_EditGameBoard.Enabled = True
         ' Editing starts on suspects; the text box is filled by CB_Clues_SelectedIndexChanged when
-        ' the index changes.
+        ' the index changes, so it is cleared first and the board as it is now is shown.
+        CB_Clues.SelectedIndex = -1
         CB_Clues.SelectedIndex = 0
     End Sub
     Private Sub Button_ExitGameBoard_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button_ExitGameBoard.Click
@@ -61,8 +62,11 @@ Partial Public Class Form1
                     ' "public", "private" or "answer".
                     LV_GameBoard(CB_Clues.SelectedIndex + 1).Items(LV_GameBoard(CB_Clues.SelectedIndex + 1).Items.Count - 1).SubItems.Add("")
                     Count4 = Count1 + 2
+                ElseIf Count1 = Count4 Then
+                    ' An empty line, as at the start of the text, is skipped.
+                    Count4 = Count1 + 2
                 Else
-                    If Count4 < TB_GameBoard.TextLength Then
+                    If Count4 <= TB_GameBoard.TextLength Then
                         LV_GameBoard(CB_Clues.SelectedIndex + 1).Items.Add(Mid(TB_GameBoard.Text, Count4))
                         LV_GameBoard(CB_Clues.SelectedIndex + 1).Items(LV_GameBoard(CB_Clues.SelectedIndex + 1).Items.Count - 1).SubItems.Add("")
                     End If

@@ -578,9 +578,10 @@ Partial Public Class Form1
 #Region " Repeat Clue "
 
     Private Sub MI_RepeatClue_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MI_RepeatClue.Click
-        ' With slot 2 set, the clue is repeated privately to that player; otherwise it is spoken
+        ' Slot 1 holds the clue, unset when the last clue button only named its category. With
+        ' slot 2 set, the clue is repeated privately to that player; otherwise it is spoken
         ' publicly.
-        If LastClue.GetValue(0) = Nothing Then
+        If LastClue.GetValue(1) = Nothing Then
             MsgBox("Error, No clues have been given out yet")
         Else
 

@@ -117,6 +117,13 @@ Public Class GuessTests
                  Assert.Contains("private", Shown(host, 1).SelectMany(Function(r) r))
                  Assert.Equal("Host:  * The Host has cleared all Private Clues * " & vbLf, Said(Sub() host.MI_ClearPrivateClues.PerformClick()))
                  Assert.DoesNotContain("private", Shown(host, 1).SelectMany(Function(r) r))
+                 Answering(Sub() host.Button_CallPlayer.PerformClick())
+                 host.Button_CallPlayer.PerformClick()
+                 host.Button_DiceRoll3.PerformClick()
+                 Answering(Sub() host.Button_CallPlayer.PerformClick())
+                 host.Button_CallPlayer.PerformClick()
+                 host.Button_GiveSuspectClue.PerformClick()
+                 Assert.Equal({"Error, No clues have been given out yet"}, Answering(Sub() host.MI_RepeatClue.PerformClick()))
              End Sub)
     End Sub
 End Class

@@ -562,7 +562,9 @@ Partial Public Class Form1
     Private Sub Button_addpoints_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles Button_addpoints.Click
         Button_addpoints.Enabled = False
         ' A disabled Button_pointsday marks the day list as the target. If both buttons are
-        ' disabled, both day and month get the points.
+        ' disabled, both day and month get the points: the day add's resort clears the name box,
+        ' so the name is kept for the month add.
+        Dim Avatar As String = tb_pointsmanual.Text
         If Not Button_pointsday.Enabled Then
             'add to day
             Manual_add_score_day()
@@ -570,6 +572,7 @@ Partial Public Class Form1
 
         If Not Button_pointsmonth.Enabled Then
             'add to month
+            tb_pointsmanual.Text = Avatar
             Manual_add_month()
         End If
         Button_addpoints.Enabled = True
@@ -633,6 +636,10 @@ Partial Public Class Form1
     End Function
     Private Sub Button_changepoints_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles Button_changepoints.Click
         Button_changepoints.Enabled = False
+        ' The day change's resort resets the month box to "Pick Avatar", so the month pick and the
+        ' new score are kept for the month change.
+        Dim MonthAvatar As String = CB_Pointsmonth.Text
+        Dim NewScore As Decimal = NUD_pointschange.Value
         If Not Button_pointsday.Enabled Then
             'add to day
             ChangeDayScore()
@@ -640,6 +647,8 @@ Partial Public Class Form1
 
         If Not Button_pointsmonth.Enabled Then
             'add to month
+            CB_Pointsmonth.Text = MonthAvatar
+            NUD_pointschange.Value = NewScore
             ChangeMonthScore()
         End If
         Button_changepoints.Enabled = True

@@ -53,6 +53,14 @@ Public Class PointsTests
                  Assert.EndsWith("Alice = 1" & vbLf, weeks)
                  host.Button_pointsmonth.PerformClick()
                  Assert.Equal("Host: Yan Has been Manually added to The Monthly Score with 2 Points" & vbLf, Said(Sub() AddPoints(host, "Yan", 2)))
+                 host.Button_pointsday.Enabled = False
+                 Assert.Equal("Host: Alice Has been Manually added to Today with 2 Points" & vbLf & "Host: The Monthly Points for Alice have been Manually Changed from 9 to 11" & vbLf,
+                              Said(Sub() AddPoints(host, "Alice", 2)))
+                 host.CB_Pointsday.SelectedItem = "Alice"
+                 host.CB_Pointsmonth.SelectedItem = "Alice"
+                 host.NUD_pointschange.Value = 4
+                 Assert.Equal("Host: Todays Points for Alice have been Manually Changed from 2 to 4" & vbLf & "Host: The Monthly Points for Alice have been Manually Changed from 11 to 4" & vbLf,
+                              Said(Sub() host.Button_changepoints.PerformClick()))
              End Sub)
     End Sub
 End Class

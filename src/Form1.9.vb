@@ -823,7 +823,8 @@ Partial Public Class Form1
             MI_LoadBoard.Enabled = False
             MI_ReSendBoard.Enabled = True
 
-
+            ' Counted again here, as the board may have been loaded or edited after Start.
+            CountClues()
             If StatusBar1.Panels(9).Text = "28" Then
                 MakeAnswer()
             End If

@@ -32,6 +32,7 @@ Public Class BoardTests
                  FillBoard(host, Board)
                  Assert.Empty(Answering(Sub() host.Button_SayBoard.PerformClick()))
                  Assert.True(host.Button_CallPlayer.Enabled)
+                 Assert.Equal(4, Shown(host, 1).Sum(Function(row) row.Count(Function(m) m = "answer")))
              End Sub)
     End Sub
 End Class

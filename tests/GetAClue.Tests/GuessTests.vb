@@ -112,7 +112,7 @@ Public Class GuessTests
                  Answering(Sub() host.Button_CallPlayer.PerformClick())
                  host.Button_CallPlayer.PerformClick()
                  host.Button_DiceRoll6.PerformClick()
-                 Guess(host, {"Plum", "Body", "Hall", "Rope"})
+                 Guess(host, Unmarked(host))
                  Assert.Equal("Host: " & Form1.LastScore & vbLf, Said(Sub() host.MI_RepeatScore.PerformClick()))
                  Assert.Contains("private", Shown(host, 1).SelectMany(Function(r) r))
                  Assert.Equal("Host:  * The Host has cleared all Private Clues * " & vbLf, Said(Sub() host.MI_ClearPrivateClues.PerformClick()))

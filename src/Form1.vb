@@ -1,3 +1,6 @@
+Imports System.Drawing.Drawing2D
+Imports System.Drawing.Printing
+
 Partial Public Class Form1
     Inherits System.Windows.Forms.Form
 

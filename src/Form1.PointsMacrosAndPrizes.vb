@@ -7,45 +7,45 @@ Partial Public Class Form1
     ''' These Date fields hold start and end times for the pacing waits after each spoken line. Each
     ''' method reuses its own pair.
     ''' </summary>
-    Dim a As Date
-    Dim d As Date
-    Dim n As Date
-    Dim r As Date
-    Dim s As Date
-    Dim f As Date
-    Dim g As Date
-    Dim b As Date
-    Dim ad As Date
-    Dim ae As Date
-    Dim af As Date
-    Dim ag As Date
-    Dim ah As Date
-    Dim at As Date
-    Dim c As Date
-    Dim h As Date
-    Dim ai As Date
-    Dim i As Date
-    Dim aj As Date
-    Dim j As Date
-    Dim ak As Date
-    Dim k As Date
-    Dim al As Date
-    Dim l As Date
-    Dim am As Date
-    Dim an As Date
+    Dim DayPointsStart As Date
+    Dim MacroStart As Date
+    Dim NeedsToAnswerStart As Date
+    Dim TopPlayersStart As Date
+    Dim ListPlayersStart As Date
+    Dim DrawStart As Date
+    Dim DPListStart As Date
+    Dim MonthPointsStart As Date
+    Dim DayPointsEnd As Date
+    Dim MonthPointsEnd As Date
+    Dim MacroEnd As Date
+    Dim DrawEnd As Date
+    Dim DPListEnd As Date
+    Dim ListPlayersEnd As Date
+    Dim MovedToMonth As Date
+    Dim HostSearchStart As Date
+    Dim HostSearchEnd As Date
+    Dim NewTieStart As Date
+    Dim NewTieEnd As Date
+    Dim PicsStart As Date
+    Dim PicsEnd As Date
+    Dim PickStart As Date
+    Dim PickEnd As Date
+    Dim WhoCanStart As Date
+    Dim WhoCanEnd As Date
+    Dim NeedsToAnswerEnd As Date
     Dim now1 As Date
     Dim now2 As Date
-    Dim q As Date
-    Dim aq As Date
-    Dim ar As Date
-    Dim t As Date
-    Dim au As Date
-    Dim u As Date
-    Dim av As Date
-    Dim v As Date
-    Dim aw As Date
-    Dim w As Date
-    Dim ax As Date
+    Dim RegistrationStart As Date
+    Dim RegistrationEnd As Date
+    Dim TopPlayersEnd As Date
+    Dim ListCalledStart As Date
+    Dim ListCalledEnd As Date
+    Dim ListLeftToCallStart As Date
+    Dim ListLeftToCallEnd As Date
+    Dim ListUsedFreeStart As Date
+    Dim ListUsedFreeEnd As Date
+    Dim SayBoardStart As Date
+    Dim SayBoardEnd As Date
     Dim PDate1 As Date
     Dim PDate2 As Date
     Dim PDate3 As Date
@@ -123,32 +123,32 @@ Partial Public Class Form1
         ElseIf rtb_pointsday.TextLength < 4 Then ' Empty
             MsgBox("Error, No Points to Say")
         Else
-            a = Now
+            DayPointsStart = Now
             txt = "Points For Today"
             DapiSpeak(txt, 5000)
-            ad = Now
-            timepassed = ad.Subtract(a)
+            DayPointsEnd = Now
+            timepassed = DayPointsEnd.Subtract(DayPointsStart)
             ' The wait is timed from just before the DapiSpeak call, so the time the call takes
             ' counts toward the interval. The loop blocks the UI thread until the interval has
             ' passed.
             Do Until timepassed.TotalMilliseconds >= interval
 
-                ad = Now
-                timepassed = ad.Subtract(a)
+                DayPointsEnd = Now
+                timepassed = DayPointsEnd.Subtract(DayPointsStart)
             Loop
             ' Speaks one line per vbLf. For "Bob 5\nAnn 3\n", k=6 gives "Bob 5", ix becomes 7,
             ' k=12 gives "Ann 3", then ix=13 ends the loop.
             Do While ix < Me.rtb_pointsday.TextLength
-                a = Now
+                DayPointsStart = Now
                 k = InStr(ix, Me.rtb_pointsday.Text, vbLf)
                 txt = Mid$(Me.rtb_pointsday.Text, ix, k - ix)
                 DapiSpeak(txt, 5000)
-                ad = Now
-                timepassed = ad.Subtract(a)
+                DayPointsEnd = Now
+                timepassed = DayPointsEnd.Subtract(DayPointsStart)
                 Do Until timepassed.TotalMilliseconds >= interval
 
-                    ad = Now
-                    timepassed = ad.Subtract(a)
+                    DayPointsEnd = Now
+                    timepassed = DayPointsEnd.Subtract(DayPointsStart)
                 Loop
                 ix = k + 1
             Loop
@@ -172,28 +172,28 @@ Partial Public Class Form1
             MsgBox("Error, No Points to Say")
         Else
 
-            b = Now
+            MonthPointsStart = Now
             txt = "Total Points for this Month"
             DapiSpeak(txt, 5000)
-            ae = Now
-            timepassed = ae.Subtract(b)
+            MonthPointsEnd = Now
+            timepassed = MonthPointsEnd.Subtract(MonthPointsStart)
             Do Until timepassed.TotalMilliseconds >= interval
 
-                ae = Now
-                timepassed = ae.Subtract(b)
+                MonthPointsEnd = Now
+                timepassed = MonthPointsEnd.Subtract(MonthPointsStart)
             Loop
 
             Do While ix < Me.rtb_pointsmonth.TextLength
-                b = Now
+                MonthPointsStart = Now
                 k = InStr(ix, Me.rtb_pointsmonth.Text, vbLf)
                 txt = Mid$(Me.rtb_pointsmonth.Text, ix, k - ix)
                 DapiSpeak(txt, 5000)
-                ae = Now
-                timepassed = ae.Subtract(b)
+                MonthPointsEnd = Now
+                timepassed = MonthPointsEnd.Subtract(MonthPointsStart)
                 Do Until timepassed.TotalMilliseconds >= interval
 
-                    ae = Now
-                    timepassed = ae.Subtract(b)
+                    MonthPointsEnd = Now
+                    timepassed = MonthPointsEnd.Subtract(MonthPointsStart)
                 Loop
                 ix = k + 1
             Loop
@@ -236,10 +236,10 @@ Partial Public Class Form1
             ' The day text is copied into the weekly log with a timestamp before the day arrays
             ' are cleared below.
             If rtb_pointsday.TextLength > 3 Then
-                c = Now()
+                MovedToMonth = Now()
                 RTB_weekbyweek.AppendText("=========Week by Week Points============")
                 RTB_weekbyweek.AppendText(vbCrLf)
-                RTB_weekbyweek.AppendText("====== Added on " & c & " ======")
+                RTB_weekbyweek.AppendText("====== Added on " & MovedToMonth & " ======")
                 RTB_weekbyweek.AppendText(vbCrLf)
                 RTB_weekbyweek.AppendText(rtb_pointsday.Text)
             End If
@@ -313,7 +313,7 @@ Partial Public Class Form1
                     If k > 0 Then
                         ' Empty lines (two vbLf in a row) are skipped.
                         If (k - mmark) > 0 Then
-                            d = Now
+                            MacroStart = Now
                             ' When CheckBox1 is ticked and TextBox3 holds a name, each line goes
                             ' to that name through DapiESP instead of DapiSpeak.
                             If CheckBox1.Checked = True And TextBox3.TextLength >= 1 Then
@@ -321,28 +321,28 @@ Partial Public Class Form1
                             Else
                                 DapiSpeak(Mid$(saystuff, mmark, k - mmark), 60000)
                             End If
-                            af = Now
-                            timepassed = af.Subtract(d)
+                            MacroEnd = Now
+                            timepassed = MacroEnd.Subtract(MacroStart)
                             Do Until timepassed.TotalMilliseconds >= interval
 
-                                af = Now
-                                timepassed = af.Subtract(d)
+                                MacroEnd = Now
+                                timepassed = MacroEnd.Subtract(MacroStart)
                             Loop
                         End If
                     Else
                         If Not Mid$(saystuff, mmark, 1) = vbLf Then
 
-                            d = Now
+                            MacroStart = Now
                             If CheckBox1.Checked = True And TextBox3.TextLength >= 1 Then
                                 DapiESP(TextBox3.Text, Mid$(saystuff, mmark), 60000)
                             Else
                                 DapiSpeak(Mid$(saystuff, mmark), 60000)
                             End If
-                            af = Now
-                            timepassed = af.Subtract(d)
+                            MacroEnd = Now
+                            timepassed = MacroEnd.Subtract(MacroStart)
                             Do Until timepassed.TotalMilliseconds >= interval
-                                af = Now
-                                timepassed = af.Subtract(d)
+                                MacroEnd = Now
+                                timepassed = MacroEnd.Subtract(MacroStart)
                             Loop
                         End If
                     End If
@@ -535,22 +535,22 @@ Partial Public Class Form1
             ' winners list; answering No leaves s at 0.
             If s = 0 Then
                 If MsgBox("All current Players have been called" & vbLf & "Do you wish to Reset ?", 4) = 6 Then
-                    f = Now
+                    DrawStart = Now
                     Array.Clear(AlreadyWon, 0, AlreadyWon.Length)
                     txt = "Everyone Called, Resetting List"
                     DapiSpeak(txt, 5000)
                     s = 1
-                    ag = Now
-                    timepassed = ag.Subtract(f)
+                    DrawEnd = Now
+                    timepassed = DrawEnd.Subtract(DrawStart)
                     Do Until timepassed.TotalMilliseconds >= interval
-                        ag = Now
-                        timepassed = ag.Subtract(f)
+                        DrawEnd = Now
+                        timepassed = DrawEnd.Subtract(DrawStart)
                     Loop
                 End If
 
             End If
             If s = 1 Then
-                f = Now
+                DrawStart = Now
                 txt = "Drawing a Player at Random..."
                 DapiSpeak(txt, 5000)
                 ' Random.Next excludes the upper bound, so x is 1 to 9999. The walk cycles the
@@ -569,12 +569,12 @@ Partial Public Class Form1
                         s = s + 1
                     End If
                 End While
-                ag = Now
-                timepassed = ag.Subtract(f)
+                DrawEnd = Now
+                timepassed = DrawEnd.Subtract(DrawStart)
                 Do Until timepassed.TotalMilliseconds >= interval
 
-                    ag = Now
-                    timepassed = ag.Subtract(f)
+                    DrawEnd = Now
+                    timepassed = DrawEnd.Subtract(DrawStart)
                 Loop
                 ' The winner goes into the first Nothing slot. This needs a free slot: with none,
                 ' IndexOf returns -1 and SetValue throws.
@@ -611,13 +611,13 @@ Partial Public Class Form1
             DapiSpeak(" * The following have won a DP this hour * ", 5000)
             For x = 0 To AlreadyWon.Length - 1
                 If AlreadyWon.GetValue(x) <> Nothing Then
-                    g = Now
+                    DPListStart = Now
                     DapiSpeak(AlreadyWon.GetValue(x).ToString, 5000)
-                    ah = Now
-                    timepassed = ah.Subtract(g)
+                    DPListEnd = Now
+                    timepassed = DPListEnd.Subtract(DPListStart)
                     Do Until timepassed.TotalMilliseconds >= interval
-                        ah = Now
-                        timepassed = ah.Subtract(g)
+                        DPListEnd = Now
+                        timepassed = DPListEnd.Subtract(DPListStart)
                     Loop
                 End If
             Next x

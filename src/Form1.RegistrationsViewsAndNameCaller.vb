@@ -164,13 +164,13 @@ Partial Public Class Form1
                                 ' Spins until interval milliseconds have passed since the send
                                 ' started, so consecutive chat messages are spaced out. The form
                                 ' does not repaint while it waits.
-                                q = Now()
+                                RegistrationStart = Now()
                                 DapiESP(ESPFROMname, "Registration Accepted", 5000)
-                                aq = Now()
-                                Dim tsp As TimeSpan = aq.Subtract(q)
+                                RegistrationEnd = Now()
+                                Dim tsp As TimeSpan = RegistrationEnd.Subtract(RegistrationStart)
                                 While tsp.TotalMilliseconds < interval
-                                    aq = Now()
-                                    tsp = aq.Subtract(q)
+                                    RegistrationEnd = Now()
+                                    tsp = RegistrationEnd.Subtract(RegistrationStart)
                                 End While
                             End If
                         End If
@@ -226,7 +226,7 @@ Partial Public Class Form1
         Dim i2 As Integer = 0
         Dim i As Integer = 0
         Dim tspr As TimeSpan
-        r = Now()
+        TopPlayersStart = Now()
 
         'IDIOT CHECKS TO SEE IF TOP 10 IS IN TODAY-POINTS OR MONTH-POINTS MODE, AND SETS ARRPTR ACCORDINGLY
         Dim arrptr As Integer
@@ -246,24 +246,24 @@ Partial Public Class Form1
             DapiSpeak("The Top " & NUD_ListTopPlayers.Value.ToString() & " Players for this month are", 5000)
         End If
 
-        ar = Now()
-        tspr = ar.Subtract(r)
+        TopPlayersEnd = Now()
+        tspr = TopPlayersEnd.Subtract(TopPlayersStart)
         While tspr.TotalMilliseconds < interval
-            ar = Now()
-            tspr = ar.Subtract(r)
+            TopPlayersEnd = Now()
+            tspr = TopPlayersEnd.Subtract(TopPlayersStart)
         End While
 
 
         Do While i < NUD_ListTopPlayers.Value And i2 < TBArray(arrptr).Length
             ' Empty slots are skipped without counting toward the requested number.
             If TBArray(arrptr).GetValue(i2) <> Nothing Then
-                r = Now()
+                TopPlayersStart = Now()
                 DapiSpeak(TBArray(arrptr).GetValue(i2).ToString & " - " & TBArray2(arrptr).GetValue(i2).ToString, 5000)
-                ar = Now()
-                tspr = ar.Subtract(r)
+                TopPlayersEnd = Now()
+                tspr = TopPlayersEnd.Subtract(TopPlayersStart)
                 While tspr.TotalMilliseconds < interval
-                    ar = Now()
-                    tspr = ar.Subtract(r)
+                    TopPlayersEnd = Now()
+                    tspr = TopPlayersEnd.Subtract(TopPlayersStart)
                 End While
                 i = i + 1
             End If
@@ -504,7 +504,7 @@ Partial Public Class Form1
 
         Button_ListPlayers.Enabled = False
 
-        s = Now()
+        ListPlayersStart = Now()
 
         ' Singular and plural wordings differ. The end marker is spoken only for lists of two or
         ' more.
@@ -515,26 +515,26 @@ Partial Public Class Form1
         Else
             DapiSpeak("There are " & LB_AllPlayers.Items.Count.ToString & " Players Registered :-", 5000)
         End If
-        at = Now()
-        Dim tspa As TimeSpan = at.Subtract(s)
+        ListPlayersEnd = Now()
+        Dim tspa As TimeSpan = ListPlayersEnd.Subtract(ListPlayersStart)
 
         ' Pauses after the header so the first name is not sent on top of it.
         While tspa.TotalMilliseconds < interval
-            at = Now()
-            tspa = at.Subtract(s)
+            ListPlayersEnd = Now()
+            tspa = ListPlayersEnd.Subtract(ListPlayersStart)
         End While
 
         Dim lJ As Integer
         For lJ = 0 To LB_AllPlayers.Items.Count - 1
 
-            s = Now()
+            ListPlayersStart = Now()
             DapiSpeak(CStr(LB_AllPlayers.Items.Item(lJ)), 5000)
-            at = Now()
-            tspa = at.Subtract(s)
+            ListPlayersEnd = Now()
+            tspa = ListPlayersEnd.Subtract(ListPlayersStart)
 
             While tspa.TotalMilliseconds < interval
-                at = Now()
-                tspa = at.Subtract(s)
+                ListPlayersEnd = Now()
+                tspa = ListPlayersEnd.Subtract(ListPlayersStart)
             End While
 
         Next
@@ -555,7 +555,7 @@ Partial Public Class Form1
 
         Button_ListCalledPlayers.Enabled = False
 
-        t = Now()
+        ListCalledStart = Now()
 
         If LB_Called.Items.Count = 0 Then
             DapiSpeak("There have been no players called this round", 5000)
@@ -564,26 +564,26 @@ Partial Public Class Form1
         Else
             DapiSpeak("There have been " & LB_Called.Items.Count.ToString & " Players called this round :-", 5000)
         End If
-        au = Now()
-        Dim tspa1 As TimeSpan = au.Subtract(t)
+        ListCalledEnd = Now()
+        Dim tspa1 As TimeSpan = ListCalledEnd.Subtract(ListCalledStart)
 
         While tspa1.TotalMilliseconds < interval
-            au = Now()
-            tspa1 = au.Subtract(t)
+            ListCalledEnd = Now()
+            tspa1 = ListCalledEnd.Subtract(ListCalledStart)
         End While
 
         Dim lK As Integer
 
         For lK = 0 To LB_Called.Items.Count - 1
 
-            t = Now()
+            ListCalledStart = Now()
             DapiSpeak(CStr(LB_Called.Items.Item(lK)), 5000)
-            au = Now()
-            tspa1 = au.Subtract(t)
+            ListCalledEnd = Now()
+            tspa1 = ListCalledEnd.Subtract(ListCalledStart)
 
             While tspa1.TotalMilliseconds < interval
-                au = Now()
-                tspa1 = au.Subtract(t)
+                ListCalledEnd = Now()
+                tspa1 = ListCalledEnd.Subtract(ListCalledStart)
             End While
 
         Next
@@ -602,7 +602,7 @@ Partial Public Class Form1
     Private Sub Button_ListLeftToCall_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button_ListLeftToCall.Click
 
         Button_ListLeftToCall.Enabled = False
-        u = Now()
+        ListLeftToCallStart = Now()
 
         If LB_LeftToCall.Items.Count = 0 Then
             DapiSpeak("There are No Players Left to Call this round", 5000)
@@ -612,24 +612,24 @@ Partial Public Class Form1
             DapiSpeak("There are " & LB_LeftToCall.Items.Count.ToString & " Players Left to Call this round :-", 5000)
         End If
 
-        av = Now()
-        Dim tspa2 As TimeSpan = av.Subtract(u)
+        ListLeftToCallEnd = Now()
+        Dim tspa2 As TimeSpan = ListLeftToCallEnd.Subtract(ListLeftToCallStart)
 
         While tspa2.TotalMilliseconds < interval
-            av = Now()
-            tspa2 = av.Subtract(u)
+            ListLeftToCallEnd = Now()
+            tspa2 = ListLeftToCallEnd.Subtract(ListLeftToCallStart)
         End While
 
         Dim lL As Integer
         For lL = 0 To LB_LeftToCall.Items.Count - 1
-            u = Now()
+            ListLeftToCallStart = Now()
             DapiSpeak(CStr(LB_LeftToCall.Items.Item(lL)), 5000)
-            av = Now()
-            tspa2 = av.Subtract(u)
+            ListLeftToCallEnd = Now()
+            tspa2 = ListLeftToCallEnd.Subtract(ListLeftToCallStart)
 
             While tspa2.TotalMilliseconds < interval
-                av = Now()
-                tspa2 = av.Subtract(u)
+                ListLeftToCallEnd = Now()
+                tspa2 = ListLeftToCallEnd.Subtract(ListLeftToCallStart)
             End While
 
         Next
@@ -649,7 +649,7 @@ Partial Public Class Form1
 
         Button_ListUsedFree.Enabled = False
 
-        v = Now()
+        ListUsedFreeStart = Now()
 
         If LB_UsedFreeGuess.Items.Count = 0 Then
             DapiSpeak("No one has used there Free Guess yet", 5000)
@@ -659,24 +659,24 @@ Partial Public Class Form1
             DapiSpeak(LB_UsedFreeGuess.Items.Count.ToString & " Players have used their Free Guess :-", 5000)
         End If
 
-        aw = Now()
-        Dim tspa3 As TimeSpan = aw.Subtract(v)
+        ListUsedFreeEnd = Now()
+        Dim tspa3 As TimeSpan = ListUsedFreeEnd.Subtract(ListUsedFreeStart)
 
         While tspa3.TotalMilliseconds < interval
-            aw = Now()
-            tspa3 = aw.Subtract(v)
+            ListUsedFreeEnd = Now()
+            tspa3 = ListUsedFreeEnd.Subtract(ListUsedFreeStart)
         End While
 
         Dim lM As Integer
         For lM = 0 To LB_UsedFreeGuess.Items.Count - 1
-            v = Now()
+            ListUsedFreeStart = Now()
             DapiSpeak(CStr(LB_UsedFreeGuess.Items.Item(lM)), 5000)
-            aw = Now()
-            tspa3 = aw.Subtract(v)
+            ListUsedFreeEnd = Now()
+            tspa3 = ListUsedFreeEnd.Subtract(ListUsedFreeStart)
 
             While tspa3.TotalMilliseconds < interval
-                aw = Now()
-                tspa3 = aw.Subtract(v)
+                ListUsedFreeEnd = Now()
+                tspa3 = ListUsedFreeEnd.Subtract(ListUsedFreeStart)
             End While
 
         Next
@@ -829,14 +829,14 @@ Partial Public Class Form1
                 MakeAnswer()
             End If
 
-            w = Now()
+            SayBoardStart = Now()
             DapiSpeak(" * Todays GameBoard is as follows * ", 5000)
-            ax = Now()
-            Dim tspa8 As TimeSpan = ax.Subtract(w)
+            SayBoardEnd = Now()
+            Dim tspa8 As TimeSpan = SayBoardEnd.Subtract(SayBoardStart)
 
             While tspa8.TotalMilliseconds < interval
-                ax = Now()
-                tspa8 = ax.Subtract(w)
+                SayBoardEnd = Now()
+                tspa8 = SayBoardEnd.Subtract(SayBoardStart)
             End While
 
             Dim rx As String
@@ -850,14 +850,14 @@ Partial Public Class Form1
                 For p = 0 To LV_GameBoard(m).Items.Count - 1
                     rx = rx & LV_GameBoard(m).Items(p).SubItems(0).Text.ToString() & ","
                 Next
-                w = Now()
+                SayBoardStart = Now()
                 DapiSpeak(rx, 5000)
-                ax = Now()
-                tspa8 = ax.Subtract(w)
+                SayBoardEnd = Now()
+                tspa8 = SayBoardEnd.Subtract(SayBoardStart)
 
                 While tspa8.TotalMilliseconds < interval
-                    ax = Now()
-                    tspa8 = ax.Subtract(w)
+                    SayBoardEnd = Now()
+                    tspa8 = SayBoardEnd.Subtract(SayBoardStart)
                 End While
 
             Next

@@ -24,29 +24,29 @@ Partial Public Class Form1
         Dim LoopCount As Integer = 0
         ' Each wait below is a busy loop on the UI thread. The window does not respond until it
         ' ends.
-        h = Now()
+        HostSearchStart = Now()
         Dim ErrStart As Object
         DapiSpeak(hostername, 5000)
-        ai = Now()
-        Dim Diff As TimeSpan = ai.Subtract(h)
+        HostSearchEnd = Now()
+        Dim Diff As TimeSpan = HostSearchEnd.Subtract(HostSearchStart)
         While Diff.TotalMilliseconds < 250
-            ai = Now()
-            Diff = ai.Subtract(h)
+            HostSearchEnd = Now()
+            Diff = HostSearchEnd.Subtract(HostSearchStart)
         End While
         DapiSpeak("To download the Card or Hoster, please goto http://www.cardhoster.example", 5000)
-        ai = Now()
-        Diff = ai.Subtract(h)
-        ' This loop is timed from h, which was set before the first speak. It holds until 1 second
-        ' after that first message, not after the second one.
+        HostSearchEnd = Now()
+        Diff = HostSearchEnd.Subtract(HostSearchStart)
+        ' This loop is timed from HostSearchStart, which was set before the first speak. It holds
+        ' until 1 second after that first message, not after the second one.
         While Diff.TotalSeconds < 1
-            ai = Now()
-            Diff = ai.Subtract(h)
+            HostSearchEnd = Now()
+            Diff = HostSearchEnd.Subtract(HostSearchStart)
         End While
-        h = Now()
-        ai = Now()
-        Diff = ai.Subtract(h)
-        ' The search gives up 10 seconds after h is reset. LoopCount = 1 also ends it when VZones
-        ' is gone or the inner wait times out.
+        HostSearchStart = Now()
+        HostSearchEnd = Now()
+        Diff = HostSearchEnd.Subtract(HostSearchStart)
+        ' The search gives up 10 seconds after HostSearchStart is reset. LoopCount = 1 also ends it
+        ' when VZones is gone or the inner wait times out.
         While hostname = "Unknown" And LoopCount = 0 And Diff.TotalSeconds < 10
 
             RichTextBox1.Clear()
@@ -63,8 +63,8 @@ Partial Public Class Form1
                 Else
                     RichTextBox1.Text = DapiGetText(CStr(ErrStart), Len(ErrStart), 5000)
                 End If
-                ai = Now()
-                Diff = ai.Subtract(h)
+                HostSearchEnd = Now()
+                Diff = HostSearchEnd.Subtract(HostSearchStart)
                 If Diff.TotalSeconds > 10 Then
                     LoopCount = 1
                 End If
@@ -108,8 +108,8 @@ Partial Public Class Form1
 
                 End If
             End If
-            ai = Now()
-            Diff = ai.Subtract(h)
+            HostSearchEnd = Now()
+            Diff = HostSearchEnd.Subtract(HostSearchStart)
         End While
         ' Success requires both no abort and a host name other than "Unknown".
         If LoopCount = 0 And Not hostname = "Unknown" Then
@@ -124,13 +124,13 @@ Partial Public Class Form1
             ' A nonzero Recoving skips the host announcement, the round display and AskForRegs,
             ' and only re-enables the controls.
             If Recoving = 0 Then
-                h = Now()
+                HostSearchStart = Now()
                 DapiSpeak("Your Host for today is " & hostname, 5000)
-                ai = Now()
-                Diff = ai.Subtract(h)
+                HostSearchEnd = Now()
+                Diff = HostSearchEnd.Subtract(HostSearchStart)
                 While Diff.TotalSeconds < 1
-                    ai = Now()
-                    Diff = ai.Subtract(h)
+                    HostSearchEnd = Now()
+                    Diff = HostSearchEnd.Subtract(HostSearchStart)
                 End While
                 StatusBar1.Panels(3).Text = RoundNumber.ToString
                 Label_Round.Text = "Round Number = " & RoundNumber.ToString()
@@ -281,13 +281,13 @@ Partial Public Class Form1
         Array.Clear(RoundNames, 0, RoundNames.Length)
         Array.Clear(RoundPick, 0, RoundPick.Length)
         RTB_TieBreaker.Clear()
-        i = Now()
+        NewTieStart = Now()
         DapiSpeak("Starting New TieBreaker", 5000)
-        aj = Now()
-        Dim diffi As TimeSpan = aj.Subtract(i)
+        NewTieEnd = Now()
+        Dim diffi As TimeSpan = NewTieEnd.Subtract(NewTieStart)
         While diffi.TotalMilliseconds < interval
-            aj = Now()
-            diffi = aj.Subtract(i)
+            NewTieEnd = Now()
+            diffi = NewTieEnd.Subtract(NewTieStart)
         End While
 
         Button_GetNumbers.Enabled = True
@@ -298,13 +298,13 @@ Partial Public Class Form1
 
         ' Passing 1 skips the "End Of List" line but still waits the interval.
         WhoCan(1)
-        i = Now()
+        NewTieStart = Now()
         DapiSpeak("Please ESP " & hostname & " a Number from 1 to 100 now", 5000)
-        aj = Now()
-        diffi = aj.Subtract(i)
+        NewTieEnd = Now()
+        diffi = NewTieEnd.Subtract(NewTieStart)
         While diffi.TotalMilliseconds < interval
-            aj = Now()
-            diffi = aj.Subtract(i)
+            NewTieEnd = Now()
+            diffi = NewTieEnd.Subtract(NewTieStart)
         End While
 
     End Sub
@@ -409,7 +409,7 @@ Partial Public Class Form1
                         ' A resent identical number produces no reply. A different number is only
                         ' taken if no one holds it yet; otherwise the earlier number stands.
                         If Not GetTextPick.GetValue(NewStart) = RoundPick.GetValue(FirstOcur) Then
-                            j = Now()
+                            PicsStart = Now()
                             If Not Array.IndexOf(RoundPick, GetTextPick.GetValue(NewStart)) = -1 Then
                                 TB_Temp.Text = CStr(RoundPick.GetValue(FirstOcur))
                                 DapiESP(Avatar, "Your New Pick of " & RichTextBox1.Text & " Has Already been sent in, Your Number is still " & TB_Temp.Text, 5000)
@@ -417,15 +417,15 @@ Partial Public Class Form1
                                 RoundPick.SetValue(GetTextPick.GetValue(NewStart), FirstOcur)
                                 DapiESP(Avatar, "Your Pick has been change to " & RichTextBox1.Text, 5000)
                             End If
-                            ak = Now()
-                            Diff = ak.Subtract(j)
+                            PicsEnd = Now()
+                            Diff = PicsEnd.Subtract(PicsStart)
                             While Diff.TotalMilliseconds < interval
-                                ak = Now()
-                                Diff = ak.Subtract(j)
+                                PicsEnd = Now()
+                                Diff = PicsEnd.Subtract(PicsStart)
                             End While
                         End If
                     Else
-                        j = Now()
+                        PicsStart = Now()
                         ' Each number may be held by only one avatar. The first avatar to send it
                         ' in keeps it.
                         If Array.IndexOf(RoundPick, GetTextPick.GetValue(NewStart)) > -1 Then
@@ -436,11 +436,11 @@ Partial Public Class Form1
                             RoundNames.SetValue(Avatar, FirstOcur)
                             DapiESP(Avatar, "Your Pick of " & RichTextBox1.Text & " Has been Accepted", 5000)
                         End If
-                        ak = Now()
-                        Diff = ak.Subtract(j)
+                        PicsEnd = Now()
+                        Diff = PicsEnd.Subtract(PicsStart)
                         While Diff.TotalMilliseconds < interval
-                            ak = Now()
-                            Diff = ak.Subtract(j)
+                            PicsEnd = Now()
+                            Diff = PicsEnd.Subtract(PicsStart)
                         End While
                     End If
                 End If
@@ -497,13 +497,13 @@ Partial Public Class Form1
         ' The upper bound of Next is exclusive, so the host's number is 1 to 100.
         result = t.Next(1, 101)
         TB_Temp.Text = CStr(result)
-        k = Now()
+        PickStart = Now()
         DapiSpeak("The Host picks " & TB_Temp.Text, 5000)
-        al = Now()
-        Diff = al.Subtract(k)
+        PickEnd = Now()
+        Diff = PickEnd.Subtract(PickStart)
         While Diff.TotalMilliseconds < interval
-            al = Now()
-            Diff = al.Subtract(k)
+            PickEnd = Now()
+            Diff = PickEnd.Subtract(PickStart)
         End While
         NewStart = 0
         While NewStart < RoundNames.Length
@@ -531,28 +531,28 @@ Partial Public Class Form1
                 j = Array.IndexOf(RoundNames, GetText.GetValue(NewStart))
                 TB_Temp.Text = CStr(RoundPick.GetValue(j))
                 RichTextBox1.Text = CStr(GetTextPick.GetValue(NewStart))
-                k = Now()
+                PickStart = Now()
                 If GetTextPick.GetValue(NewStart) = 0 Then
                     DapiSpeak(GetText.GetValue(NewStart) + " Got it Spot On WTG !!", 5000)
                 Else
                     DapiSpeak(GetText.GetValue(NewStart) + " Was '" + RichTextBox1.Text + "' Away, with a guess of " + TB_Temp.Text, 5000)
                 End If
-                al = Now()
-                Diff = al.Subtract(k)
+                PickEnd = Now()
+                Diff = PickEnd.Subtract(PickStart)
                 While Diff.TotalMilliseconds < interval
-                    al = Now()
-                    Diff = al.Subtract(k)
+                    PickEnd = Now()
+                    Diff = PickEnd.Subtract(PickStart)
                 End While
             End If
             NewStart = NewStart + 1
         End While
-        k = Now()
+        PickStart = Now()
         DapiSpeak(" ++ End of List ++ ", 5000)
-        al = Now()
-        Diff = al.Subtract(k)
+        PickEnd = Now()
+        Diff = PickEnd.Subtract(PickStart)
         While Diff.TotalMilliseconds < interval
-            al = Now()
-            Diff = al.Subtract(k)
+            PickEnd = Now()
+            Diff = PickEnd.Subtract(PickStart)
         End While
         GB_TieBreaker.Enabled = True
 
@@ -577,46 +577,46 @@ Partial Public Class Form1
         Dim j As Integer
         Dim Diff As TimeSpan
         If CheckedListBox1.CheckedItems.Count > 0 Then
-            l = Now()
+            WhoCanStart = Now()
             DapiSpeak("Only The Following People May Answer", 5000)
-            am = Now()
-            Diff = am.Subtract(l)
+            WhoCanEnd = Now()
+            Diff = WhoCanEnd.Subtract(WhoCanStart)
             While Diff.TotalMilliseconds < interval
-                am = Now()
-                Diff = am.Subtract(l)
+                WhoCanEnd = Now()
+                Diff = WhoCanEnd.Subtract(WhoCanStart)
             End While
 
             While j < CheckedListBox1.Items.Count
                 If CheckedListBox1.GetItemCheckState(j) = CheckState.Checked Then
-                    l = Now()
+                    WhoCanStart = Now()
                     DapiSpeak(ReturnAvieName(CStr(CheckedListBox1.Items.Item(j))), 5000)
-                    am = Now()
-                    Diff = am.Subtract(l)
+                    WhoCanEnd = Now()
+                    Diff = WhoCanEnd.Subtract(WhoCanStart)
                     While Diff.TotalMilliseconds < interval
-                        am = Now()
-                        Diff = am.Subtract(l)
+                        WhoCanEnd = Now()
+                        Diff = WhoCanEnd.Subtract(WhoCanStart)
                     End While
                 End If
                 j = j + 1
             End While
-            l = Now()
+            WhoCanStart = Now()
             If EndList = 0 Then
                 DapiSpeak(" ++ End Of List ++ ", 5000)
             End If
-            am = Now()
-            Diff = am.Subtract(l)
+            WhoCanEnd = Now()
+            Diff = WhoCanEnd.Subtract(WhoCanStart)
             While Diff.TotalMilliseconds < interval
-                am = Now()
-                Diff = am.Subtract(l)
+                WhoCanEnd = Now()
+                Diff = WhoCanEnd.Subtract(WhoCanStart)
             End While
         Else
-            l = Now()
+            WhoCanStart = Now()
             DapiSpeak("Everyone May Answer", 5000)
-            am = Now()
-            Diff = am.Subtract(l)
+            WhoCanEnd = Now()
+            Diff = WhoCanEnd.Subtract(WhoCanStart)
             While Diff.TotalMilliseconds < interval
-                am = Now()
-                Diff = am.Subtract(l)
+                WhoCanEnd = Now()
+                Diff = WhoCanEnd.Subtract(WhoCanStart)
             End While
         End If
         GB_TieBreaker.Enabled = True
@@ -630,14 +630,14 @@ Partial Public Class Form1
         Dim j As Integer
         Dim k As Integer
         If CheckedListBox1.CheckedItems.Count > 0 Then
-            n = Now()
+            NeedsToAnswerStart = Now()
             Dim Diff As TimeSpan
             DapiSpeak("Checking Who Still needs to Send in a Number", 5000)
-            an = Now()
-            Diff = an.Subtract(n)
+            NeedsToAnswerEnd = Now()
+            Diff = NeedsToAnswerEnd.Subtract(NeedsToAnswerStart)
             While Diff.TotalMilliseconds < interval
-                an = Now()
-                Diff = an.Subtract(n)
+                NeedsToAnswerEnd = Now()
+                Diff = NeedsToAnswerEnd.Subtract(NeedsToAnswerStart)
             End While
 
             While j < CheckedListBox1.Items.Count
@@ -646,29 +646,29 @@ Partial Public Class Form1
                     ' yet.
                     If Array.IndexOf(RoundNames, ReturnAvieName(CStr(CheckedListBox1.Items.Item(j)))) = -1 Then
                         k = 1
-                        n = Now()
+                        NeedsToAnswerStart = Now()
                         DapiSpeak(ReturnAvieName(CStr(CheckedListBox1.Items.Item(j))), 5000)
-                        an = Now()
-                        Diff = an.Subtract(n)
+                        NeedsToAnswerEnd = Now()
+                        Diff = NeedsToAnswerEnd.Subtract(NeedsToAnswerStart)
                         While Diff.TotalMilliseconds < interval
-                            an = Now()
-                            Diff = an.Subtract(n)
+                            NeedsToAnswerEnd = Now()
+                            Diff = NeedsToAnswerEnd.Subtract(NeedsToAnswerStart)
                         End While
                     End If
                 End If
                 j = j + 1
             End While
-            n = Now()
+            NeedsToAnswerStart = Now()
             If k > 0 Then
                 DapiSpeak(" ++ End Of List ++ ", 5000)
             Else
                 DapiSpeak("Everyone has Sent in a Number", 5000)
             End If
-            an = Now()
-            Diff = an.Subtract(n)
+            NeedsToAnswerEnd = Now()
+            Diff = NeedsToAnswerEnd.Subtract(NeedsToAnswerStart)
             While Diff.TotalMilliseconds < interval
-                an = Now()
-                Diff = an.Subtract(n)
+                NeedsToAnswerEnd = Now()
+                Diff = NeedsToAnswerEnd.Subtract(NeedsToAnswerStart)
             End While
         Else
             MsgBox("No Selected Avatars - Everyone can answer")

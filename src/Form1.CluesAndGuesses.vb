@@ -26,27 +26,27 @@ Partial Public Class Form1
         If StatusBar1.Panels(9).Text <> "N/A" Then
 
             ' Pick a random clue type (1-4), exculding clue types which are fully private
-            Dim TestFullPrivate(4) As Boolean
-            Dim ClueIndexNo As Integer
+            Dim HasBlankClue(4) As Boolean
             Dim ClueType As Integer
+            Dim ClueIndexNo As Integer
 
-            ' Setting ClueType to 10 ends the inner loop early and leaves it at 11 after Next. A
+            ' Setting ClueIndexNo to 10 ends the inner loop early and leaves it at 11 after Next. A
             ' value above 8 then marks the category as holding at least one blank clue, so True
             ' here means a clue can still be drawn. The test holds only while each list has 8 or
             ' fewer items.
-            For ClueIndexNo = 1 To 4
-                TestFullPrivate.SetValue(False, ClueIndexNo)
-                For ClueType = 0 To LV_GameBoard(ClueIndexNo).Items.Count - 1
-                    If LV_GameBoard(ClueIndexNo).Items(ClueType).SubItems(1).Text = "" Then 'Looking for blank clues
-                        ClueType = 10
+            For ClueType = 1 To 4
+                HasBlankClue.SetValue(False, ClueType)
+                For ClueIndexNo = 0 To LV_GameBoard(ClueType).Items.Count - 1
+                    If LV_GameBoard(ClueType).Items(ClueIndexNo).SubItems(1).Text = "" Then 'Looking for blank clues
+                        ClueIndexNo = 10
                     End If
                 Next
-                If ClueType > 8 Then
-                    TestFullPrivate.SetValue(True, ClueIndexNo)
+                If ClueIndexNo > 8 Then
+                    HasBlankClue.SetValue(True, ClueType)
                 End If
             Next
 
-            ClueIndexNo = 1
+            ClueType = 1
             Dim RandomLoops As Integer
             RandomLoops = randObj.Next(10, 300)
 
@@ -55,12 +55,12 @@ Partial Public Class Form1
             ' and RandomLoops = 10 it stops on 1. At least one open category is needed, or this
             ' never ends.
             While RandomLoops > 0
-                If (TestFullPrivate.GetValue(ClueIndexNo) = True) Then
+                If (HasBlankClue.GetValue(ClueType) = True) Then
                     RandomLoops = RandomLoops - 1
                 End If
                 If RandomLoops > 0 Then
-                    ClueIndexNo = ClueIndexNo + 1
-                    If ClueIndexNo > 4 Then ClueIndexNo = 1
+                    ClueType = ClueType + 1
+                    If ClueType > 4 Then ClueType = 1
                 End If
             End While
 
@@ -87,36 +87,36 @@ Partial Public Class Form1
             ' answer items are never drawn. The chosen category is known to have a blank clue,
             ' which lets the loop end.
             While RandomLoops > 0
-                If LV_GameBoard(ClueIndexNo).Items(ClueSelected).SubItems(1).Text = "" Then
+                If LV_GameBoard(ClueType).Items(ClueSelected).SubItems(1).Text = "" Then
                     RandomLoops = RandomLoops - 1
                 End If
                 If RandomLoops > 0 Then
                     ClueSelected = ClueSelected + 1
-                    If ClueSelected >= LV_GameBoard(ClueIndexNo).Items.Count Then ClueSelected = 0
+                    If ClueSelected >= LV_GameBoard(ClueType).Items.Count Then ClueSelected = 0
                 End If
             End While
 
             ' Marking the item private takes it out of later draws, which only count blank items.
-            LV_GameBoard(ClueIndexNo).Items(ClueSelected).SubItems(1).Text = "private"
+            LV_GameBoard(ClueType).Items(ClueSelected).SubItems(1).Text = "private"
 
             ' Cleared first so a player name from an earlier private clue is not kept for a public
             ' one, which would send the repeat privately.
             Array.Clear(LastClue, 0, LastClue.Length)
-            Select Case ClueIndexNo
+            Select Case ClueType
                 Case 1
-                    DapiESP(TB_Player.Text, "Your free clue is | Suspects - " & LV_GameBoard(ClueIndexNo).Items(ClueSelected).SubItems(0).Text.ToString, 5000)
+                    DapiESP(TB_Player.Text, "Your free clue is | Suspects - " & LV_GameBoard(ClueType).Items(ClueSelected).SubItems(0).Text.ToString, 5000)
                     LastClue.SetValue("Suspects", 0)
                 Case 2
-                    DapiESP(TB_Player.Text, "Your free clue is | Victims - " & LV_GameBoard(ClueIndexNo).Items(ClueSelected).SubItems(0).Text.ToString, 5000)
+                    DapiESP(TB_Player.Text, "Your free clue is | Victims - " & LV_GameBoard(ClueType).Items(ClueSelected).SubItems(0).Text.ToString, 5000)
                     LastClue.SetValue("Victims", 0)
                 Case 3
-                    DapiESP(TB_Player.Text, "Your free clue is | Rooms - " & LV_GameBoard(ClueIndexNo).Items(ClueSelected).SubItems(0).Text.ToString, 5000)
+                    DapiESP(TB_Player.Text, "Your free clue is | Rooms - " & LV_GameBoard(ClueType).Items(ClueSelected).SubItems(0).Text.ToString, 5000)
                     LastClue.SetValue("Rooms", 0)
                 Case 4
-                    DapiESP(TB_Player.Text, "Your free clue is | Weapons - " & LV_GameBoard(ClueIndexNo).Items(ClueSelected).SubItems(0).Text.ToString, 5000)
+                    DapiESP(TB_Player.Text, "Your free clue is | Weapons - " & LV_GameBoard(ClueType).Items(ClueSelected).SubItems(0).Text.ToString, 5000)
                     LastClue.SetValue("Weapons", 0)
             End Select
-            LastClue.SetValue(LV_GameBoard(ClueIndexNo).Items(ClueSelected).SubItems(0).Text.ToString, 1)
+            LastClue.SetValue(LV_GameBoard(ClueType).Items(ClueSelected).SubItems(0).Text.ToString, 1)
             LastClue.SetValue(TB_Player.Text.ToString, 2)
 
         End If 'If clues arent free
@@ -235,14 +235,14 @@ Partial Public Class Form1
                 LV_GameBoard(x1Loop).SelectedItems.Clear()
             Next
 
-            Dim s1 As Object
+            Dim Buffer As Object
             Dim Found As Boolean = False
             Dim ESPGuess As Boolean = False
             RichTextBox1.Clear()
             ' A buffer of 32678 null characters and its length go to DapiGetText. A result under 5
             ' characters is treated as a time-out.
-            s1 = New String(Chr(0), 32678)
-            RichTextBox1.Text = DapiGetText(CType(s1, String), Len(s1), 5000)
+            Buffer = New String(Chr(0), 32678)
+            RichTextBox1.Text = DapiGetText(CType(Buffer, String), Len(Buffer), 5000)
             If RichTextBox1.TextLength < 5 Then
                 MsgBox("DapiTimeOut - No Text Grabbed")
             Else

@@ -36,8 +36,8 @@ Partial Public Class Form1
     Private Sub Button_UpdateBoard_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button_UpdateBoard.Click
         If CB_Clues.SelectedIndex > -1 Then
             LV_GameBoard(CB_Clues.SelectedIndex + 1).Items.Clear()
-            Dim Count4 As Integer = 1
-            Dim Count1 As Integer
+            Dim LineStart As Integer = 1
+            Dim LineEnd As Integer
 
             ' Lines typed under Mono end in a bare line feed: every line ends in CrLf before parsing.
             TB_GameBoard.Text = Replace(Replace(TB_GameBoard.Text, vbCrLf, vbLf), vbLf, vbCrLf)
@@ -50,27 +50,27 @@ Partial Public Class Form1
             TB_GameBoard.Text = Replace(TB_GameBoard.Text, ",", "")
             TB_GameBoard.Text = Replace(TB_GameBoard.Text, "[", "")
             TB_GameBoard.Text = Replace(TB_GameBoard.Text, "]", "")
-            ' Count4 is the 1-based start of the current line, and 0 ends parsing; each category
+            ' LineStart is the 1-based start of the current line, and 0 ends parsing; each category
             ' keeps at most 7 entries. For example, with "Knife" CrLf "Rope", the first pass adds
-            ' "Knife" and moves Count4 to 8. No CrLf follows, so "Rope" is taken from position 8
+            ' "Knife" and moves LineStart to 8. No CrLf follows, so "Rope" is taken from position 8
             ' and parsing stops.
-            Do While Count4 > 0 And LV_GameBoard(CB_Clues.SelectedIndex + 1).Items.Count < 7
-                Count1 = InStr(Count4, TB_GameBoard.Text, vbCrLf)
-                If Count1 > Count4 Then
-                    LV_GameBoard(CB_Clues.SelectedIndex + 1).Items.Add(Mid(TB_GameBoard.Text, Count4, Count1 - Count4))
+            Do While LineStart > 0 And LV_GameBoard(CB_Clues.SelectedIndex + 1).Items.Count < 7
+                LineEnd = InStr(LineStart, TB_GameBoard.Text, vbCrLf)
+                If LineEnd > LineStart Then
+                    LV_GameBoard(CB_Clues.SelectedIndex + 1).Items.Add(Mid(TB_GameBoard.Text, LineStart, LineEnd - LineStart))
                     ' The second subitem holds the clue status: empty when unassigned, otherwise
                     ' "public", "private" or "answer".
                     LV_GameBoard(CB_Clues.SelectedIndex + 1).Items(LV_GameBoard(CB_Clues.SelectedIndex + 1).Items.Count - 1).SubItems.Add("")
-                    Count4 = Count1 + 2
-                ElseIf Count1 = Count4 Then
+                    LineStart = LineEnd + 2
+                ElseIf LineEnd = LineStart Then
                     ' An empty line, as at the start of the text, is skipped.
-                    Count4 = Count1 + 2
+                    LineStart = LineEnd + 2
                 Else
-                    If Count4 <= TB_GameBoard.TextLength Then
-                        LV_GameBoard(CB_Clues.SelectedIndex + 1).Items.Add(Mid(TB_GameBoard.Text, Count4))
+                    If LineStart <= TB_GameBoard.TextLength Then
+                        LV_GameBoard(CB_Clues.SelectedIndex + 1).Items.Add(Mid(TB_GameBoard.Text, LineStart))
                         LV_GameBoard(CB_Clues.SelectedIndex + 1).Items(LV_GameBoard(CB_Clues.SelectedIndex + 1).Items.Count - 1).SubItems.Add("")
                     End If
-                    Count4 = 0
+                    LineStart = 0
                 End If
             Loop
             Call SaveGameBoard(recoverpath + "\GetAClueGB.gac")
@@ -105,23 +105,23 @@ Partial Public Class Form1
         Dim Conta2 As Integer
         Dim Conta3 As Integer
         ' Slots 0 to 3 hold header positions, and slot 4 holds the end of the text.
-        Dim booted(0 To 4) As Integer
+        Dim HeaderPos(0 To 4) As Integer
 
         RTB_Settings.LoadFile(FileName, RichTextBoxStreamType.PlainText)
 
         ' A final line feed makes sure the last Weapons entry is terminated and gets read.
         RTB_Settings.AppendText(vbLf)
 
-        booted.SetValue(InStr(RTB_Settings.Text, "[suspects]" & vbLf), 0)
-        booted.SetValue(InStr(RTB_Settings.Text, "[victims]" & vbLf), 1)
-        booted.SetValue(InStr(RTB_Settings.Text, "[Rooms]" & vbLf), 2)
-        booted.SetValue(InStr(RTB_Settings.Text, "[Weapons]" & vbLf), 3)
+        HeaderPos.SetValue(InStr(RTB_Settings.Text, "[suspects]" & vbLf), 0)
+        HeaderPos.SetValue(InStr(RTB_Settings.Text, "[victims]" & vbLf), 1)
+        HeaderPos.SetValue(InStr(RTB_Settings.Text, "[Rooms]" & vbLf), 2)
+        HeaderPos.SetValue(InStr(RTB_Settings.Text, "[Weapons]" & vbLf), 3)
         ' This is the end bound for the Weapons section, one past the text.
-        booted.SetValue(RTB_Settings.TextLength + 1, 4)
+        HeaderPos.SetValue(RTB_Settings.TextLength + 1, 4)
 
         ' All four headers must be present, spelled exactly like this and in this order; otherwise
         ' no list is cleared.
-        If booted.GetValue(0) > 0 AndAlso booted.GetValue(1) > booted.GetValue(0) AndAlso booted.GetValue(2) > booted.GetValue(1) AndAlso booted.GetValue(3) > booted.GetValue(2) Then
+        If HeaderPos.GetValue(0) > 0 AndAlso HeaderPos.GetValue(1) > HeaderPos.GetValue(0) AndAlso HeaderPos.GetValue(2) > HeaderPos.GetValue(1) AndAlso HeaderPos.GetValue(3) > HeaderPos.GetValue(2) Then
 
             For Conta1 = 0 To 3
 
@@ -130,12 +130,12 @@ Partial Public Class Form1
                 ' Searching from one past the header start finds the line feed that ends the
                 ' header line. For example, "[suspects]" at position 1 ends at 11, so its first
                 ' entry starts at 12.
-                Conta2 = InStr(CInt(booted.GetValue(Conta1)) + 1, RTB_Settings.Text, vbLf)
+                Conta2 = InStr(CInt(HeaderPos.GetValue(Conta1)) + 1, RTB_Settings.Text, vbLf)
                 Conta3 = Conta2 + 1
                 Conta2 = InStr(Conta2 + 1, RTB_Settings.Text, vbLf)
                 ' An entry is taken only if its line feed comes before the next header, which
                 ' keeps each section in its own list, up to 7 entries.
-                Do While Conta2 > 0 And Conta2 < booted.GetValue(Conta1 + 1) And LV_GameBoard(Conta1 + 1).Items.Count < 7
+                Do While Conta2 > 0 And Conta2 < HeaderPos.GetValue(Conta1 + 1) And LV_GameBoard(Conta1 + 1).Items.Count < 7
                     LV_GameBoard(Conta1 + 1).Items.Add(Mid(RTB_Settings.Text, Conta3, Conta2 - Conta3))
                     LV_GameBoard(Conta1 + 1).Items(LV_GameBoard(Conta1 + 1).Items.Count - 1).SubItems.Add("")
                     Conta3 = Conta2 + 1
@@ -187,12 +187,12 @@ Partial Public Class Form1
                     testboard = testboard & LV_GameBoard(Conta1).Items(Conta2).SubItems(0).Text.ToString & ","
                 Next
                 ' The pause is timed from before the send, so the send itself counts toward
-                ' Interval.
+                ' interval.
                 PDate1 = Now
                 DapiESP(testname, testboard, 5000)
                 EDate1 = Now
                 DiffTime = EDate1.Subtract(PDate1)
-                Do While DiffTime.TotalMilliseconds < Interval
+                Do While DiffTime.TotalMilliseconds < interval
                     EDate1 = Now
                     DiffTime = EDate1.Subtract(PDate1)
                 Loop
@@ -270,7 +270,7 @@ Partial Public Class Form1
             DapiSpeak("WTG " & TB_Player.Text.ToString & " You have been called", 5000)
             EDate2 = Now
             DiffTime = EDate2.Subtract(PDate2)
-            Do While DiffTime.TotalMilliseconds < Interval
+            Do While DiffTime.TotalMilliseconds < interval
                 EDate2 = Now
                 DiffTime = EDate2.Subtract(PDate2)
             Loop
@@ -297,7 +297,7 @@ Partial Public Class Form1
                     DapiSpeak(" * End of Round " & RoundNumber.ToString & " * ", 5000)
                     EDate2 = Now
                     DiffTime = EDate2.Subtract(PDate2)
-                    Do While DiffTime.TotalMilliseconds < Interval
+                    Do While DiffTime.TotalMilliseconds < interval
                         EDate2 = Now
                         DiffTime = EDate2.Subtract(PDate2)
                     Loop
@@ -329,7 +329,7 @@ Partial Public Class Form1
         DapiSpeak("The Public Clues so far are :-", 5000)
         EDate3 = Now
         DiffTime = EDate3.Subtract(PDate3)
-        Do While DiffTime.TotalMilliseconds < Interval
+        Do While DiffTime.TotalMilliseconds < interval
             EDate3 = Now
             DiffTime = EDate3.Subtract(PDate3)
         Loop
@@ -364,7 +364,7 @@ Partial Public Class Form1
             DapiSpeak(OutSpeak, 5000)
             EDate3 = Now
             DiffTime = EDate3.Subtract(PDate3)
-            Do While DiffTime.TotalMilliseconds < Interval
+            Do While DiffTime.TotalMilliseconds < interval
                 EDate3 = Now
                 DiffTime = EDate3.Subtract(PDate3)
             Loop
@@ -408,7 +408,7 @@ Partial Public Class Form1
         End If
         EDate4 = Now
         DiffTime = EDate4.Subtract(PDate4)
-        Do While DiffTime.TotalMilliseconds < Interval
+        Do While DiffTime.TotalMilliseconds < interval
             EDate4 = Now
             DiffTime = EDate4.Subtract(PDate4)
         Loop
@@ -439,7 +439,7 @@ Partial Public Class Form1
         End Select
         EDate4 = Now
         DiffTime = EDate4.Subtract(PDate4)
-        Do While DiffTime.TotalMilliseconds < Interval
+        Do While DiffTime.TotalMilliseconds < interval
             EDate4 = Now
             DiffTime = EDate4.Subtract(PDate4)
         Loop
@@ -549,7 +549,7 @@ Partial Public Class Form1
         End If
     End Function
     Private Function RandomClue()
-        Dim Goodfalse(0 To 4) As Boolean
+        Dim HasBlankClue(0 To 4) As Boolean
         Dim Conta1 As Integer
         Dim Conta2 As Integer
 
@@ -565,7 +565,7 @@ Partial Public Class Form1
             Call DapiSpeak(" * Sorry there are no clues left to give * ", 5000)
         Else
             For Conta1 = 1 To 4
-                Goodfalse.SetValue(False, Conta1)
+                HasBlankClue.SetValue(False, Conta1)
                 For Conta2 = 0 To LV_GameBoard(Conta1).Items.Count - 1
                     If LV_GameBoard(Conta1).Items(Conta2).SubItems(1).Text = "" Then
                         ' This uses the same early-exit marker as ListClueChoice, and it likewise
@@ -574,7 +574,7 @@ Partial Public Class Form1
                     End If
                 Next
                 If Conta2 > 8 Then
-                    Goodfalse.SetValue(True, Conta1)
+                    HasBlankClue.SetValue(True, Conta1)
                 End If
             Next
             Conta1 = 1
@@ -585,7 +585,7 @@ Partial Public Class Form1
             ' flagged, which the panel 9 check above is relied on to ensure.
             Conta2 = randObj.Next(10, 300)
             Do While Conta2 > 0
-                If Goodfalse.GetValue(Conta1) = True Then
+                If HasBlankClue.GetValue(Conta1) = True Then
                     Conta2 -= 1
                 End If
                 If Conta2 > 0 Then
@@ -595,12 +595,12 @@ Partial Public Class Form1
                     End If
                 End If
             Loop
-            ' PDate5 is set just before the wait, so this is a plain pause of Interval
+            ' PDate5 is set just before the wait, so this is a plain pause of interval
             ' milliseconds.
             PDate5 = Now
             EDate5 = Now
             Dim DiffTime2 As TimeSpan = EDate5.Subtract(PDate5)
-            Do While DiffTime2.TotalMilliseconds < Interval
+            Do While DiffTime2.TotalMilliseconds < interval
                 EDate5 = Now
                 DiffTime2 = EDate5.Subtract(PDate5)
             Loop

@@ -58,17 +58,17 @@ Partial Public Class Form1
     Dim EDate5 As Date
 
     Private Sub CB_Pointsmonth_SelectedIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles CB_Pointsmonth.SelectedIndexChanged
-        Dim tempa As String
-        Dim ct As Integer
-        Dim x As Integer
-        tempa = CB_Pointsmonth.Text
+        Dim Sdata As String
+        Dim found As Integer
+        Dim realpoints As Integer
+        Sdata = CB_Pointsmonth.Text
         ' "Pick Avatar" is the placeholder entry, so it has no points to look up.
         If CB_Pointsmonth.Text = "Pick Avatar" Then
         Else
-            ct = Array.IndexOf(myArrmonth, tempa)
-            If ct > -1 Then
-                x = myarrmonth2.GetValue(ct)
-                NUD_pointschange.Value = x
+            found = Array.IndexOf(myarrmonth, Sdata)
+            If found > -1 Then
+                realpoints = myarrmonth2.GetValue(found)
+                NUD_pointschange.Value = realpoints
             End If
         End If
     End Sub
@@ -228,8 +228,8 @@ Partial Public Class Form1
     Private Function Day_to_month()
         Dim x As Integer
         Dim n As Integer
-        Dim hj As Integer
-        Dim I As Integer
+        Dim DayPoints As Integer
+        Dim MonthPoints As Integer
         ' Style 4 shows Yes/No buttons, and 6 is the value returned for Yes.
         If MsgBox("Are You Sure you want to Move the Points to the Monthly Total ?", 4) = 6 Then
 
@@ -243,25 +243,25 @@ Partial Public Class Form1
                 RTB_weekbyweek.AppendText(vbCrLf)
                 RTB_weekbyweek.AppendText(rtb_pointsday.Text)
             End If
-            For x = 0 To myArrday.Length - 1 Step 1
+            For x = 0 To myarrday.Length - 1 Step 1
                 tb_pointsmanual.Clear()
-                tb_pointsmanual.Text = myArrday.GetValue(x)
+                tb_pointsmanual.Text = myarrday.GetValue(x)
                 ' Cleared slots come back as "" here and are skipped.
                 If Not tb_pointsmanual.Text = "" Then
-                    n = Array.IndexOf(myArrmonth, tb_pointsmanual.Text)
+                    n = Array.IndexOf(myarrmonth, tb_pointsmanual.Text)
                     ' A known name has its points added, for example day 5 plus month 10 gives 15.
                     ' A new name goes into the first Nothing slot. That needs a free slot: with
                     ' none, IndexOf returns -1 and SetValue throws.
                     If n > -1 Then
-                        hj = myarrday2.GetValue(x)
-                        I = myarrmonth2.GetValue(n)
-                        hj = hj + I
-                        myarrmonth2.SetValue(hj, n)
+                        DayPoints = myarrday2.GetValue(x)
+                        MonthPoints = myarrmonth2.GetValue(n)
+                        DayPoints = DayPoints + MonthPoints
+                        myarrmonth2.SetValue(DayPoints, n)
                     Else
-                        n = Array.IndexOf(myArrmonth, Nothing)
-                        myArrmonth.SetValue(tb_pointsmanual.Text, n)
-                        hj = myarrday2.GetValue(x)
-                        myarrmonth2.SetValue(hj, n)
+                        n = Array.IndexOf(myarrmonth, Nothing)
+                        myarrmonth.SetValue(tb_pointsmanual.Text, n)
+                        DayPoints = myarrday2.GetValue(x)
+                        myarrmonth2.SetValue(DayPoints, n)
                     End If
                 End If
             Next x
@@ -515,8 +515,8 @@ Partial Public Class Form1
         Dim txt As String
         Dim timeadd As Integer
         Dim timepassed As TimeSpan
-        Dim qq As Random
-        qq = New Random()
+        Dim DrawRandom As Random
+        DrawRandom = New Random()
         If Me.LB_AllPlayers.Items.Count = 0 Then
             MsgBox("Error No Players to Draw From")
         Else
@@ -557,7 +557,7 @@ Partial Public Class Form1
                 ' list, counting only players who have not won, and stops on the x-th. With 3
                 ' eligible players and x=4, it lands on the first eligible one again. The check
                 ' above guarantees at least one eligible player, so the walk ends.
-                x = qq.Next(1, 10000)
+                x = DrawRandom.Next(1, 10000)
                 s = 0
                 n = -1
                 While s < x

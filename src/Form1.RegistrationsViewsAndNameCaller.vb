@@ -75,10 +75,10 @@ Partial Public Class Form1
 
             RichTextBox1.Clear()
 
-            Dim arg3 As Object
+            Dim Buffer As Object
             ' Buffer of null characters for DapiGetText to fill; its length is passed with it.
-            arg3 = New String(CChar(vbNullChar), 32678)
-            RichTextBox1.Text = DapiGetText(arg3, Len(arg3), 5000)
+            Buffer = New String(CChar(vbNullChar), 32678)
+            RichTextBox1.Text = DapiGetText(Buffer, Len(Buffer), 5000)
 
             '</Prepare For VZone Grabbing>
 
@@ -107,7 +107,7 @@ Partial Public Class Form1
                 'GRAB EACH AVIE'S CARD ...
                 Dim ESPFROMname As String
                 Dim ESPFROMMsgTypeName As String
-                Dim ESPPolicyScriptNamePos As Integer
+                Dim ColonPos As Integer
 
                 Do While txtStartPos < RichTextBox1.TextLength And txtStartPos > 0
                     '----------------------------------------------------------------
@@ -119,18 +119,18 @@ Partial Public Class Form1
                         ' skips that prefix. For example, a line feed at 10 gives 11 here, and the
                         ' name starts at 20.
                         txtFoundPos += 1
-                        ESPPolicyScriptNamePos = InStr(txtFoundPos, RichTextBox1.Text, ": ", CompareMethod.Binary)
+                        ColonPos = InStr(txtFoundPos, RichTextBox1.Text, ": ", CompareMethod.Binary)
                         ' With no ": " left, the name is taken to run to the end of the grabbed
                         ' text.
-                        If ESPPolicyScriptNamePos < 1 Then ESPPolicyScriptNamePos = RichTextBox1.TextLength
-                        ESPFROMname = Mid(RichTextBox1.Text, txtFoundPos + 9, ESPPolicyScriptNamePos - (txtFoundPos + 9))
+                        If ColonPos < 1 Then ColonPos = RichTextBox1.TextLength
+                        ESPFROMname = Mid(RichTextBox1.Text, txtFoundPos + 9, ColonPos - (txtFoundPos + 9))
                         '----------------------------------------------------------------
                         ' GRAB THE DapiESP FROM MSGTYPE NAME
                         '----------------------------------------------------------------
                         ' With no line feed left, the message runs to the end of the grabbed text.
-                        txtStartPos = InStr(ESPPolicyScriptNamePos, RichTextBox1.Text, vbLf, CompareMethod.Binary)
+                        txtStartPos = InStr(ColonPos, RichTextBox1.Text, vbLf, CompareMethod.Binary)
                         If txtStartPos = 0 Then txtStartPos = RichTextBox1.TextLength + 1
-                        ESPFROMMsgTypeName = Mid(RichTextBox1.Text, ESPPolicyScriptNamePos + 2, Math.Max(0, txtStartPos - (ESPPolicyScriptNamePos + 2)))
+                        ESPFROMMsgTypeName = Mid(RichTextBox1.Text, ColonPos + 2, Math.Max(0, txtStartPos - (ColonPos + 2)))
 
                         '----------------------------------------------------------------
                         ' GRAB AVIE CARD IF REG WAS SUBMITTED
@@ -145,7 +145,7 @@ Partial Public Class Form1
                             ' announcement text must match the wording spoken in
                             ' Button_DeletePlayer_Click, or deleted players come back on the next
                             ' grab.
-                            If LB_AllPlayers.Items.IndexOf(ESPFROMname) = -1 And InStr(ESPPolicyScriptNamePos, RichTextBox1.Text, vbLf & hostname & ": " & ESPFROMname & " has been removed from the list", CompareMethod.Binary) = 0 Then
+                            If LB_AllPlayers.Items.IndexOf(ESPFROMname) = -1 And InStr(ColonPos, RichTextBox1.Text, vbLf & hostname & ": " & ESPFROMname & " has been removed from the list", CompareMethod.Binary) = 0 Then
                                 LB_AllPlayers.Items.Add(ESPFROMname)
                                 ' Players already called this round are registered but not queued
                                 ' again.

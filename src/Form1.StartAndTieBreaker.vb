@@ -9,7 +9,7 @@ Partial Public Class Form1
     ''' <summary>
     ''' Returns True only when a host name was found. The form stays disabled while the search runs.
     ''' </summary>
-    Private Function Start(ByVal Recoving As Integer) As Boolean
+    Private Function Start(ByVal Recovering As Integer) As Boolean
         MI_Recover.Enabled = False
         Start = False
         Me.Enabled = False
@@ -25,7 +25,7 @@ Partial Public Class Form1
         ' Each wait below is a busy loop on the UI thread. The window does not respond until it
         ' ends.
         HostSearchStart = Now()
-        Dim ErrStart As Object
+        Dim Buffer As Object
         DapiSpeak(hostername, 5000)
         HostSearchEnd = Now()
         Dim Diff As TimeSpan = HostSearchEnd.Subtract(HostSearchStart)
@@ -52,8 +52,8 @@ Partial Public Class Form1
             RichTextBox1.Clear()
             ' The buffer is filled with Chr(0) characters, and its length is passed as the size
             ' DapiGetText may fill.
-            ErrStart = (New String((Chr(0)), 32678))
-            RichTextBox1.Text = DapiGetText(CStr(ErrStart), Len(ErrStart), 5000)
+            Buffer = (New String((Chr(0)), 32678))
+            RichTextBox1.Text = DapiGetText(CStr(Buffer), Len(Buffer), 5000)
             ' Fewer than 5 characters is treated as no chat text received yet, so the read is
             ' retried.
             While RichTextBox1.TextLength < 5 And LoopCount = 0
@@ -61,7 +61,7 @@ Partial Public Class Form1
                     MsgBox("VZones is not running")
                     LoopCount = 1
                 Else
-                    RichTextBox1.Text = DapiGetText(CStr(ErrStart), Len(ErrStart), 5000)
+                    RichTextBox1.Text = DapiGetText(CStr(Buffer), Len(Buffer), 5000)
                 End If
                 HostSearchEnd = Now()
                 Diff = HostSearchEnd.Subtract(HostSearchStart)
@@ -121,9 +121,9 @@ Partial Public Class Form1
             Button_AskForRegs.Enabled = True
             TC_NameCaller.Enabled = True
             CountClues()
-            ' A nonzero Recoving skips the host announcement, the round display and AskForRegs,
+            ' A nonzero Recovering skips the host announcement, the round display and AskForRegs,
             ' and only re-enables the controls.
-            If Recoving = 0 Then
+            If Recovering = 0 Then
                 HostSearchStart = Now()
                 DapiSpeak("Your Host for today is " & hostname, 5000)
                 HostSearchEnd = Now()
@@ -317,8 +317,8 @@ Partial Public Class Form1
 
         Array.Clear(GetText, 0, GetText.Length)
         Array.Clear(GetTextPick, 0, GetTextPick.Length)
-        Dim ReturnValue3 As Object = (New String((Chr(0)), 32678))
-        RichTextBox1.Text = DapiGetText(CStr(ReturnValue3), Len(ReturnValue3), 1500)
+        Dim Buffer As Object = (New String((Chr(0)), 32678))
+        RichTextBox1.Text = DapiGetText(CStr(Buffer), Len(Buffer), 1500)
 
         If RichTextBox1.TextLength < 5 Then
             MsgBox("DapiTimeOut... Please Try again")

@@ -221,7 +221,7 @@ Partial Public Class Form1
     Private Function RecoverHoster()
         Dim x As Integer
         Dim y As Integer
-        Dim LenBlah As Integer
+        Dim position As Integer
         Dim indelim As Integer
         Dim indelim2 As Integer
         If File.Exists(recoverpath + "\GetAClueHost.hbu") Then
@@ -240,13 +240,13 @@ Partial Public Class Form1
                 For x = 1 To 4
                     LV_GameBoard(x).Items.Clear()
                     For y = 0 To 6
-                        LenBlah = InStr(RTB_FileTemp.Text, vbLf & "GameBoard " & x.ToString & "/" & y.ToString & " = ")
-                        If LenBlah > 0 Then
-                            LenBlah = LenBlah + 17
-                            indelim = InStr(LenBlah, RTB_FileTemp.Text, ",")
-                            indelim2 = InStr(LenBlah, RTB_FileTemp.Text, vbLf)
+                        position = InStr(RTB_FileTemp.Text, vbLf & "GameBoard " & x.ToString & "/" & y.ToString & " = ")
+                        If position > 0 Then
+                            position = position + 17
+                            indelim = InStr(position, RTB_FileTemp.Text, ",")
+                            indelim2 = InStr(position, RTB_FileTemp.Text, vbLf)
                             LV_GameBoard(x).Items.Add(Mid(RTB_FileTemp.Text, indelim + 1, indelim2 - indelim - 1))
-                            LV_GameBoard(x).Items(LV_GameBoard(x).Items.Count - 1).SubItems.Add(Mid(RTB_FileTemp.Text, LenBlah, indelim - LenBlah))
+                            LV_GameBoard(x).Items(LV_GameBoard(x).Items.Count - 1).SubItems.Add(Mid(RTB_FileTemp.Text, position, indelim - position))
                         End If
                     Next
                 Next
@@ -255,31 +255,31 @@ Partial Public Class Form1
                 'LastClue
                 Array.Clear(LastClue, 0, LastClue.Length)
                 For x = 0 To 2
-                    LenBlah = InStr(RTB_FileTemp.Text, "LastClue" & x.ToString & " = ")
-                    If LenBlah > 1 Then
-                        LenBlah = LenBlah + 12
-                        indelim = InStr(LenBlah, RTB_FileTemp.Text, vbLf)
-                        LastClue.SetValue(Mid(RTB_FileTemp.Text, LenBlah, indelim - LenBlah), x)
+                    position = InStr(RTB_FileTemp.Text, "LastClue" & x.ToString & " = ")
+                    If position > 1 Then
+                        position = position + 12
+                        indelim = InStr(position, RTB_FileTemp.Text, vbLf)
+                        LastClue.SetValue(Mid(RTB_FileTemp.Text, position, indelim - position), x)
                     End If
                 Next
                 'End of LastClue
 
                 'Round Number
-                LenBlah = InStr(RTB_FileTemp.Text, "Round Number = ")
-                If LenBlah > 0 Then
-                    indelim = InStr(LenBlah, RTB_FileTemp.Text, vbLf)
-                    RoundNumber = MakeNumber(Mid(RTB_FileTemp.Text, LenBlah, indelim - LenBlah))
+                position = InStr(RTB_FileTemp.Text, "Round Number = ")
+                If position > 0 Then
+                    indelim = InStr(position, RTB_FileTemp.Text, vbLf)
+                    RoundNumber = MakeNumber(Mid(RTB_FileTemp.Text, position, indelim - position))
                 End If
                 Label_Round.Text = "Round Number = " & RoundNumber.ToString
                 'End of RoundNumber
 
                 'Statusbars
                 For x = 0 To 9
-                    LenBlah = InStr(RTB_FileTemp.Text, vbLf & "StatusBar" & x.ToString & " = ")
-                    If LenBlah > 0 Then
-                        LenBlah = LenBlah + 14
-                        indelim = InStr(LenBlah, RTB_FileTemp.Text, vbLf)
-                        StatusBar1.Panels(x).Text = Mid(RTB_FileTemp.Text, LenBlah, indelim - LenBlah)
+                    position = InStr(RTB_FileTemp.Text, vbLf & "StatusBar" & x.ToString & " = ")
+                    If position > 0 Then
+                        position = position + 14
+                        indelim = InStr(position, RTB_FileTemp.Text, vbLf)
+                        StatusBar1.Panels(x).Text = Mid(RTB_FileTemp.Text, position, indelim - position)
                     End If
                 Next
                 'End of StatusBars
@@ -323,62 +323,62 @@ Partial Public Class Form1
                 'End of Guess/Dice/Clues
 
                 'InProg Active button
-                LenBlah = InStr(RTB_FileTemp.Text, vbLf & "Player = ")
-                If LenBlah > 0 Then
-                    LenBlah = LenBlah + 10
-                    indelim = InStr(LenBlah, RTB_FileTemp.Text, vbLf)
-                    TB_Player.Text = Mid(RTB_FileTemp.Text, LenBlah, indelim - LenBlah)
+                position = InStr(RTB_FileTemp.Text, vbLf & "Player = ")
+                If position > 0 Then
+                    position = position + 10
+                    indelim = InStr(position, RTB_FileTemp.Text, vbLf)
+                    TB_Player.Text = Mid(RTB_FileTemp.Text, position, indelim - position)
                 End If
                 'End of InProg Active Button
 
                 'DP Winner
-                LenBlah = InStr(RTB_FileTemp.Text, vbLf & "DP Winner = ")
-                While LenBlah > 0
-                    LenBlah = LenBlah + 13
-                    indelim = InStr(LenBlah, RTB_FileTemp.Text, vbLf)
+                position = InStr(RTB_FileTemp.Text, vbLf & "DP Winner = ")
+                While position > 0
+                    position = position + 13
+                    indelim = InStr(position, RTB_FileTemp.Text, vbLf)
                     x = Array.IndexOf(AlreadyWon, Nothing)
-                    AlreadyWon.SetValue(Mid(RTB_FileTemp.Text, LenBlah, indelim - LenBlah), x)
-                    LenBlah = InStr(LenBlah, RTB_FileTemp.Text, vbLf & "DP Winner = ")
+                    AlreadyWon.SetValue(Mid(RTB_FileTemp.Text, position, indelim - position), x)
+                    position = InStr(position, RTB_FileTemp.Text, vbLf & "DP Winner = ")
                 End While
                 'End of DP Winner
 
                 'LB_AllPlayers
-                LenBlah = InStr(RTB_FileTemp.Text, vbLf & "LB_AllPlayers = ")
-                While LenBlah > 0
-                    LenBlah = LenBlah + 17
-                    indelim = InStr(LenBlah, RTB_FileTemp.Text, vbLf)
-                    LB_AllPlayers.Items.Add(Mid(RTB_FileTemp.Text, LenBlah, indelim - LenBlah))
-                    LenBlah = InStr(LenBlah, RTB_FileTemp.Text, vbLf & "LB_AllPlayers = ")
+                position = InStr(RTB_FileTemp.Text, vbLf & "LB_AllPlayers = ")
+                While position > 0
+                    position = position + 17
+                    indelim = InStr(position, RTB_FileTemp.Text, vbLf)
+                    LB_AllPlayers.Items.Add(Mid(RTB_FileTemp.Text, position, indelim - position))
+                    position = InStr(position, RTB_FileTemp.Text, vbLf & "LB_AllPlayers = ")
                 End While
                 'End of LB_AllPlayers
 
                 'LB_Called
-                LenBlah = InStr(RTB_FileTemp.Text, vbLf & "LB_Called = ")
-                While LenBlah > 0
-                    LenBlah = LenBlah + 13
-                    indelim = InStr(LenBlah, RTB_FileTemp.Text, vbLf)
-                    LB_Called.Items.Add(Mid(RTB_FileTemp.Text, LenBlah, indelim - LenBlah))
-                    LenBlah = InStr(LenBlah, RTB_FileTemp.Text, vbLf & "LB_Called = ")
+                position = InStr(RTB_FileTemp.Text, vbLf & "LB_Called = ")
+                While position > 0
+                    position = position + 13
+                    indelim = InStr(position, RTB_FileTemp.Text, vbLf)
+                    LB_Called.Items.Add(Mid(RTB_FileTemp.Text, position, indelim - position))
+                    position = InStr(position, RTB_FileTemp.Text, vbLf & "LB_Called = ")
                 End While
                 'End of LB_Called
 
                 'LB_LeftToCall
-                LenBlah = InStr(RTB_FileTemp.Text, vbLf & "LB_LeftToCall = ")
-                While LenBlah > 0
-                    LenBlah = LenBlah + 17
-                    indelim = InStr(LenBlah, RTB_FileTemp.Text, vbLf)
-                    LB_LeftToCall.Items.Add(Mid(RTB_FileTemp.Text, LenBlah, indelim - LenBlah))
-                    LenBlah = InStr(LenBlah, RTB_FileTemp.Text, vbLf & "LB_LeftToCall = ")
+                position = InStr(RTB_FileTemp.Text, vbLf & "LB_LeftToCall = ")
+                While position > 0
+                    position = position + 17
+                    indelim = InStr(position, RTB_FileTemp.Text, vbLf)
+                    LB_LeftToCall.Items.Add(Mid(RTB_FileTemp.Text, position, indelim - position))
+                    position = InStr(position, RTB_FileTemp.Text, vbLf & "LB_LeftToCall = ")
                 End While
                 'End of LB_LeftToCall
 
                 'LB_UsedFreeGuess
-                LenBlah = InStr(RTB_FileTemp.Text, vbLf & "LB_UsedFreeGuess = ")
-                While LenBlah > 0
-                    LenBlah = LenBlah + 20
-                    indelim = InStr(LenBlah, RTB_FileTemp.Text, vbLf)
-                    LB_UsedFreeGuess.Items.Add(Mid(RTB_FileTemp.Text, LenBlah, indelim - LenBlah))
-                    LenBlah = InStr(LenBlah, RTB_FileTemp.Text, vbLf & "LB_UsedFreeGuess = ")
+                position = InStr(RTB_FileTemp.Text, vbLf & "LB_UsedFreeGuess = ")
+                While position > 0
+                    position = position + 20
+                    indelim = InStr(position, RTB_FileTemp.Text, vbLf)
+                    LB_UsedFreeGuess.Items.Add(Mid(RTB_FileTemp.Text, position, indelim - position))
+                    position = InStr(position, RTB_FileTemp.Text, vbLf & "LB_UsedFreeGuess = ")
                 End While
                 'End of LB_UsedFreeGuess
 
@@ -395,11 +395,11 @@ Partial Public Class Form1
                 'End of Game Solved
 
                 'LastScore
-                LenBlah = InStr(RTB_FileTemp.Text, vbLf & "LastScore = ")
-                If LenBlah > 0 Then
-                    LenBlah = LenBlah + 13
-                    indelim = InStr(LenBlah, RTB_FileTemp.Text, vbLf)
-                    LastScore = Mid(RTB_FileTemp.Text, LenBlah, indelim - LenBlah)
+                position = InStr(RTB_FileTemp.Text, vbLf & "LastScore = ")
+                If position > 0 Then
+                    position = position + 13
+                    indelim = InStr(position, RTB_FileTemp.Text, vbLf)
+                    LastScore = Mid(RTB_FileTemp.Text, position, indelim - position)
                 Else
                     LastScore = ""
                 End If

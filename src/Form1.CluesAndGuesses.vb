@@ -104,20 +104,20 @@ Partial Public Class Form1
             Array.Clear(LastClue, 0, LastClue.Length)
             Select Case ClueType
                 Case 1
-                    DapiESP(TB_Player.Text, "Your free clue is | Suspects - " & LV_GameBoard(ClueType).Items(ClueSelected).SubItems(0).Text.ToString, 5000)
+                    DapiESP(TB_Player.Text, "Your free clue is | Suspects - " & LV_GameBoard(ClueType).Items(ClueSelected).SubItems(0).Text, 5000)
                     LastClue.SetValue("Suspects", 0)
                 Case 2
-                    DapiESP(TB_Player.Text, "Your free clue is | Victims - " & LV_GameBoard(ClueType).Items(ClueSelected).SubItems(0).Text.ToString, 5000)
+                    DapiESP(TB_Player.Text, "Your free clue is | Victims - " & LV_GameBoard(ClueType).Items(ClueSelected).SubItems(0).Text, 5000)
                     LastClue.SetValue("Victims", 0)
                 Case 3
-                    DapiESP(TB_Player.Text, "Your free clue is | Rooms - " & LV_GameBoard(ClueType).Items(ClueSelected).SubItems(0).Text.ToString, 5000)
+                    DapiESP(TB_Player.Text, "Your free clue is | Rooms - " & LV_GameBoard(ClueType).Items(ClueSelected).SubItems(0).Text, 5000)
                     LastClue.SetValue("Rooms", 0)
                 Case 4
-                    DapiESP(TB_Player.Text, "Your free clue is | Weapons - " & LV_GameBoard(ClueType).Items(ClueSelected).SubItems(0).Text.ToString, 5000)
+                    DapiESP(TB_Player.Text, "Your free clue is | Weapons - " & LV_GameBoard(ClueType).Items(ClueSelected).SubItems(0).Text, 5000)
                     LastClue.SetValue("Weapons", 0)
             End Select
-            LastClue.SetValue(LV_GameBoard(ClueType).Items(ClueSelected).SubItems(0).Text.ToString, 1)
-            LastClue.SetValue(TB_Player.Text.ToString, 2)
+            LastClue.SetValue(LV_GameBoard(ClueType).Items(ClueSelected).SubItems(0).Text, 1)
+            LastClue.SetValue(TB_Player.Text, 2)
 
         End If 'If clues arent free
     End Function
@@ -172,41 +172,29 @@ Partial Public Class Form1
         Array.Clear(LastClue, 0, LastClue.Length)
         Select Case ClueNo
             Case 1
-                Dim s3 As String
-                s3 = " * The Clue Selected was Suspects * "
-                DapiSpeak(s3, 5000)
+                DapiSpeak(" * The Clue Selected was Suspects * ", 5000)
                 LastClue.SetValue("Suspects", 0)
             Case 2
-                Dim s3 As String
-                s3 = " * The Clue Selected was Victims * "
-                DapiSpeak(s3, 5000)
+                DapiSpeak(" * The Clue Selected was Victims * ", 5000)
                 LastClue.SetValue("Victims", 0)
             Case 3
-                Dim s3 As String
-                s3 = " * The Clue Selected was Rooms * "
-                DapiSpeak(s3, 5000)
+                DapiSpeak(" * The Clue Selected was Rooms * ", 5000)
                 LastClue.SetValue("Rooms", 0)
             Case 4
-                Dim s3 As String
-                s3 = " * The Clue Selected was Weapons * "
-                DapiSpeak(s3, 5000)
+                DapiSpeak(" * The Clue Selected was Weapons * ", 5000)
                 LastClue.SetValue("Weapons", 0)
         End Select
 
         Select Case StatusBar1.Panels(5).Text
             Case "1", "3"
                 LV_GameBoard(ClueNo).Items(ClueSelected).SubItems(1).Text = "private"
-                Dim s2 As String
-                s2 = "Your clue is " & LV_GameBoard(ClueNo).Items(ClueSelected).SubItems(0).Text.ToString
-                DapiESP(TB_Player.Text, s2, 5000)
-                LastClue.SetValue(LV_GameBoard(ClueNo).Items(ClueSelected).SubItems(0).Text.ToString, 1)
-                LastClue.SetValue(TB_Player.Text.ToString, 2)
+                DapiESP(TB_Player.Text, "Your clue is " & LV_GameBoard(ClueNo).Items(ClueSelected).SubItems(0).Text, 5000)
+                LastClue.SetValue(LV_GameBoard(ClueNo).Items(ClueSelected).SubItems(0).Text, 1)
+                LastClue.SetValue(TB_Player.Text, 2)
             Case "2", "4"
                 LV_GameBoard(ClueNo).Items(ClueSelected).SubItems(1).Text = "public"
-                Dim s2 As String
-                s2 = "The Clue is " & LV_GameBoard(ClueNo).Items(ClueSelected).SubItems(0).Text.ToString
-                DapiSpeak(s2, 5000)
-                LastClue.SetValue(LV_GameBoard(ClueNo).Items(ClueSelected).SubItems(0).Text.ToString, 1)
+                DapiSpeak("The Clue is " & LV_GameBoard(ClueNo).Items(ClueSelected).SubItems(0).Text, 5000)
+                LastClue.SetValue(LV_GameBoard(ClueNo).Items(ClueSelected).SubItems(0).Text, 1)
         End Select
 
         CountClues()
@@ -261,8 +249,8 @@ Partial Public Class Form1
                 ' player's name from matching. The later of the two matches wins.
                 While CurrentLoop > 0 And Found = False
 
-                    ESPGuessLine = InStrRev(RichTextBox1.Text, ControlChars.Lf & "ESP from " & TB_Player.Text.ToString & ": ", CurrentLoop)
-                    SpeakGuess = InStrRev(RichTextBox1.Text, ControlChars.Lf & TB_Player.Text.ToString & ": ", CurrentLoop)
+                    ESPGuessLine = InStrRev(RichTextBox1.Text, ControlChars.Lf & "ESP from " & TB_Player.Text & ": ", CurrentLoop)
+                    SpeakGuess = InStrRev(RichTextBox1.Text, ControlChars.Lf & TB_Player.Text & ": ", CurrentLoop)
                     If SpeakGuess > ESPGuessLine Then
 
                         CurrentLoop = SpeakGuess
@@ -488,20 +476,14 @@ Partial Public Class Form1
             Loop
 
             If callpos = "5" Then
-                Dim s4 As String
-                s4 = "You have made the guess of - " & GuessString.ToString
-                DapiESP(TB_Player.Text, s4, 5000)
+                DapiESP(TB_Player.Text, "You have made the guess of - " & GuessString, 5000)
 
             ElseIf callpos = "FreeGuess" Then
                 LB_UsedFreeGuess.Items.Add(TB_Player.Text)
-                Dim s4 As String
-                s4 = TB_Player.Text.ToString & " has used their free guess with - " & GuessString.ToString
-                DapiSpeak(s4, 5000)
+                DapiSpeak(TB_Player.Text & " has used their free guess with - " & GuessString, 5000)
 
             Else
-                Dim s4 As String
-                s4 = TB_Player.Text.ToString & " has made the guess of - " & GuessString.ToString
-                DapiSpeak(s4, 5000)
+                DapiSpeak(TB_Player.Text & " has made the guess of - " & GuessString, 5000)
             End If
 
             ' Each selected "answer" is worth one point. All four give 50 instead of 4, mark the
@@ -549,19 +531,19 @@ Partial Public Class Form1
 
             Select Case Points2Give
                 Case 0
-                    LastScore = TB_Player.Text.ToString & " Didnt get any correct"
+                    LastScore = TB_Player.Text & " Didnt get any correct"
                 Case 1
-                    LastScore = TB_Player.Text.ToString & " Got 1 correct and gains 1 Point"
+                    LastScore = TB_Player.Text & " Got 1 correct and gains 1 Point"
                 Case 2, 3
-                    LastScore = TB_Player.Text.ToString & " Got " & Points2Give.ToString & " correct and gains " & Points2Give.ToString & " Points"
+                    LastScore = TB_Player.Text & " Got " & Points2Give.ToString & " correct and gains " & Points2Give.ToString & " Points"
                 Case 4
-                    LastScore = TB_Player.Text.ToString & " Got all 4 correct and gains 50 points !!"
+                    LastScore = TB_Player.Text & " Got all 4 correct and gains 50 points !!"
             End Select
             ' The backup follows the new score, so Recover can repeat it.
             RunBackUp()
 
             Dim s9 As String
-            s9 = LastScore.ToString
+            s9 = LastScore
             DapiSpeak(s9, 5000)
 
             x1Loop = 1
@@ -585,14 +567,9 @@ Partial Public Class Form1
             MsgBox("Error, No clues have been given out yet")
         Else
 
-            Dim s1 As String
-            Dim s2 As String
             If LastClue.GetValue(2) = Nothing Then
-                s1 = "The Last Clue was " & LastClue.GetValue(0).ToString & " - " & LastClue.GetValue(1).ToString
-                DapiSpeak(s1, 5000)
-            Else : s1 = LastClue.GetValue(2).ToString
-                s2 = "Your Last Clue was " & LastClue.GetValue(0).ToString & " - " & LastClue.GetValue(1).ToString
-                DapiESP(s1, s2, 5000)
+                DapiSpeak("The Last Clue was " & LastClue.GetValue(0).ToString & " - " & LastClue.GetValue(1).ToString, 5000)
+            Else : DapiESP(LastClue.GetValue(2).ToString, "Your Last Clue was " & LastClue.GetValue(0).ToString & " - " & LastClue.GetValue(1).ToString, 5000)
 
             End If
 
@@ -638,9 +615,7 @@ Partial Public Class Form1
                     x1Loop = x1Loop + 1
                 Loop
 
-                Dim s6 As String
-                s6 = "The Solution for today was - " & GuessString.ToString
-                DapiSpeak(s6, 5000)
+                DapiSpeak("The Solution for today was - " & GuessString, 5000)
             End If
         Else
             MsgBox("Error, Game not solved yet")
@@ -653,7 +628,7 @@ Partial Public Class Form1
             MsgBox("Error, No scores have been given out yet")
         Else
             Dim s As String
-            s = LastScore.ToString
+            s = LastScore
             DapiSpeak(s, 5000)
         End If
     End Sub

@@ -29,7 +29,7 @@ Partial Public Class Form1
 
             ' Combo index 0 to 3 maps to board categories 1 to 4.
             For conta As Integer = 0 To LV_GameBoard(CB_Clues.SelectedIndex + 1).Items.Count - 1
-                TB_GameBoard.AppendText(LV_GameBoard(CB_Clues.SelectedIndex + 1).Items(conta).SubItems(0).Text.ToString & vbCrLf)
+                TB_GameBoard.AppendText(LV_GameBoard(CB_Clues.SelectedIndex + 1).Items(conta).SubItems(0).Text & vbCrLf)
             Next
         End If
     End Sub
@@ -83,19 +83,19 @@ Partial Public Class Form1
         ' Header names, their case and their order must match what LoadGameBoard searches for.
         RTB_Settings.Text = ("[suspects]" & vbLf)
         For Conta1 = 0 To ListView1.Items.Count - 1
-            RTB_Settings.AppendText(ListView1.Items(Conta1).SubItems(0).Text.ToString & vbLf)
+            RTB_Settings.AppendText(ListView1.Items(Conta1).SubItems(0).Text & vbLf)
         Next
         RTB_Settings.AppendText("[victims]" & vbLf)
         For Conta1 = 0 To ListView2.Items.Count - 1
-            RTB_Settings.AppendText(ListView2.Items(Conta1).SubItems(0).Text.ToString & vbLf)
+            RTB_Settings.AppendText(ListView2.Items(Conta1).SubItems(0).Text & vbLf)
         Next
         RTB_Settings.AppendText("[Rooms]" & vbLf)
         For Conta1 = 0 To ListView3.Items.Count - 1
-            RTB_Settings.AppendText(ListView3.Items(Conta1).SubItems(0).Text.ToString & vbLf)
+            RTB_Settings.AppendText(ListView3.Items(Conta1).SubItems(0).Text & vbLf)
         Next
         RTB_Settings.AppendText("[Weapons]" & vbLf)
         For Conta1 = 0 To ListView4.Items.Count - 1
-            RTB_Settings.AppendText(ListView4.Items(Conta1).SubItems(0).Text.ToString & vbLf)
+            RTB_Settings.AppendText(ListView4.Items(Conta1).SubItems(0).Text & vbLf)
         Next
 
         RTB_Settings.SaveFile(FileName, RichTextBoxStreamType.PlainText)
@@ -184,7 +184,7 @@ Partial Public Class Form1
                 ' why edited names have their commas stripped.
                 testboard = "ñNewboard" & Conta1.ToString & "::"
                 For Conta2 = 0 To LV_GameBoard(Conta1).Items.Count - 1
-                    testboard = testboard & LV_GameBoard(Conta1).Items(Conta2).SubItems(0).Text.ToString & ","
+                    testboard = testboard & LV_GameBoard(Conta1).Items(Conta2).SubItems(0).Text & ","
                 Next
                 ' The pause is timed from before the send, so the send itself counts toward
                 ' interval.
@@ -267,7 +267,7 @@ Partial Public Class Form1
             GB_DiceRolls.Enabled = True
 
             PDate2 = Now
-            DapiSpeak("WTG " & TB_Player.Text.ToString & " You have been called", 5000)
+            DapiSpeak("WTG " & TB_Player.Text & " You have been called", 5000)
             EDate2 = Now
             DiffTime = EDate2.Subtract(PDate2)
             Do While DiffTime.TotalMilliseconds < interval
@@ -339,7 +339,7 @@ Partial Public Class Form1
             OutSpeak = ""
             For Conta1 = 0 To LV_GameBoard(Conta2).Items.Count - 1
                 If LV_GameBoard(Conta2).Items(Conta1).SubItems(1).Text = "public" Then
-                    OutSpeak = OutSpeak & LV_GameBoard(Conta2).Items(Conta1).SubItems(0).Text.ToString & " | "
+                    OutSpeak = OutSpeak & LV_GameBoard(Conta2).Items(Conta1).SubItems(0).Text & " | "
                 End If
             Next
             If OutSpeak = "" Then

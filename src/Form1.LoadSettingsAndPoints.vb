@@ -490,7 +490,7 @@ Partial Public Class Form1
     End Function
 
     Private Function Manual_add_score_day()
-        Dim part1, msgbx As String
+        Dim part1 As String
 
         If tb_pointsmanual.Text = "" Then
             MsgBox("No Avatar Selected")
@@ -507,8 +507,7 @@ Partial Public Class Form1
             newtotal = newtotal + oldtotal
             part1 = CStr(newtotal)
             Dim part2 As String = CStr(oldtotal)
-            msgbx = "Todays Points for " & tb_pointsmanual.Text & " have been Manually Changed from " & part2 & " to " & part1
-            DapiSpeak(msgbx, 5000)
+            DapiSpeak("Todays Points for " & tb_pointsmanual.Text & " have been Manually Changed from " & part2 & " to " & part1, 5000)
             myarrday2.SetValue(newtotal, found)
         Else
             'not found check for blank spot and add
@@ -517,8 +516,7 @@ Partial Public Class Form1
             newtotal = Convert.ToInt32(NUD_manualadd.Value)
             myarrday2.SetValue(newtotal, found)
             part1 = CStr(newtotal)
-            msgbx = tb_pointsmanual.Text & " Has been Manually added to Today with " & part1 & " Points"
-            DapiSpeak(msgbx, 5000)
+            DapiSpeak(tb_pointsmanual.Text & " Has been Manually added to Today with " & part1 & " Points", 5000)
         End If
 
         ReSort_Points()
@@ -527,7 +525,7 @@ Partial Public Class Form1
     End Function
 
     Private Function Manual_add_month()
-        Dim part1, msgbx As String
+        Dim part1 As String
 
         If tb_pointsmanual.Text = "" Then
             MsgBox("No Avatar Selected")
@@ -542,8 +540,7 @@ Partial Public Class Form1
             newtotal = newtotal + oldtotal
             part1 = CStr(newtotal)
             Dim part2 As String = CStr(oldtotal)
-            msgbx = "The Monthly Points for " & tb_pointsmanual.Text & " have been Manually Changed from " & part2 & " to " & part1
-            DapiSpeak(msgbx, 5000)
+            DapiSpeak("The Monthly Points for " & tb_pointsmanual.Text & " have been Manually Changed from " & part2 & " to " & part1, 5000)
             myarrmonth2.SetValue(newtotal, found)
         Else
             'not found check for blank spot and add
@@ -552,8 +549,7 @@ Partial Public Class Form1
             newtotal = Convert.ToInt32(NUD_manualadd.Value)
             myarrmonth2.SetValue(newtotal, found)
             part1 = CStr(newtotal)
-            msgbx = tb_pointsmanual.Text & " Has been Manually added to The Monthly Score with " & part1 & " Points"
-            DapiSpeak(msgbx, 5000)
+            DapiSpeak(tb_pointsmanual.Text & " Has been Manually added to The Monthly Score with " & part1 & " Points", 5000)
         End If
 
         ReSort_Points()
@@ -580,7 +576,7 @@ Partial Public Class Form1
 
     Private Function ChangeDayScore()
         Dim Ninteger, found As Integer
-        Dim Sdata, msgbx, Sdataold, NString As String
+        Dim Sdata, Sdataold, NString As String
 
         Sdata = CB_Pointsday.Text
         ' "Pick Avatar" is the text ShowPointsDay leaves in the box, so it means no player is
@@ -598,8 +594,7 @@ Partial Public Class Form1
             NString = CStr(Ninteger)
             Sdataold = CStr(myarrday2.GetValue(found))
             'speak to check points change
-            msgbx = "Todays Points for " & Sdata & " have been Manually Changed from " & Sdataold & " to " & NString
-            DapiSpeak(msgbx, 5000)
+            DapiSpeak("Todays Points for " & Sdata & " have been Manually Changed from " & Sdataold & " to " & NString, 5000)
             myarrday2.SetValue(Ninteger, found)
         End If
 
@@ -610,7 +605,7 @@ Partial Public Class Form1
     End Function
     Private Function ChangeMonthScore()
         Dim Ninteger, found As Integer
-        Dim Sdata, msgbx, Sdataold, NString As String
+        Dim Sdata, Sdataold, NString As String
 
         Sdata = CB_Pointsmonth.Text
         If CB_Pointsmonth.Text = "Pick Avatar" Then
@@ -624,8 +619,7 @@ Partial Public Class Form1
             NString = CStr(Ninteger)
             Sdataold = CStr(myarrmonth2.GetValue(found))
             'speak to check points change
-            msgbx = "The Monthly Points for " & Sdata & " have been Manually Changed from " & Sdataold & " to " & NString
-            DapiSpeak(msgbx, 5000)
+            DapiSpeak("The Monthly Points for " & Sdata & " have been Manually Changed from " & Sdataold & " to " & NString, 5000)
             myarrmonth2.SetValue(Ninteger, found)
         End If
 

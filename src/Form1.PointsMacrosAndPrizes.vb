@@ -113,7 +113,6 @@ Partial Public Class Form1
     Private Function say_daypoints()
         Button_saypoints.Enabled = False
         Dim ix As Object
-        Dim txt As String
         Dim timepassed As TimeSpan
 
         ix = 1
@@ -124,8 +123,7 @@ Partial Public Class Form1
             MsgBox("Error, No Points to Say")
         Else
             DayPointsStart = Now
-            txt = "Points For Today"
-            DapiSpeak(txt, 5000)
+            DapiSpeak("Points For Today", 5000)
             DayPointsEnd = Now
             timepassed = DayPointsEnd.Subtract(DayPointsStart)
             ' The wait is timed from just before the DapiSpeak call, so the time the call takes
@@ -141,8 +139,7 @@ Partial Public Class Form1
             Do While ix < Me.rtb_pointsday.TextLength
                 DayPointsStart = Now
                 k = InStr(ix, Me.rtb_pointsday.Text, vbLf)
-                txt = Mid$(Me.rtb_pointsday.Text, ix, k - ix)
-                DapiSpeak(txt, 5000)
+                DapiSpeak(Mid$(Me.rtb_pointsday.Text, ix, k - ix), 5000)
                 DayPointsEnd = Now
                 timepassed = DayPointsEnd.Subtract(DayPointsStart)
                 Do Until timepassed.TotalMilliseconds >= interval
@@ -152,8 +149,7 @@ Partial Public Class Form1
                 Loop
                 ix = k + 1
             Loop
-            txt = " ++ End of Points ++ "
-            DapiSpeak(txt, 5000)
+            DapiSpeak(" ++ End of Points ++ ", 5000)
         End If
         Button_saypoints.Enabled = True
     End Function
@@ -161,7 +157,6 @@ Partial Public Class Form1
     Private Function say_monthpoints()
         Button_saypoints.Enabled = False
         Dim ix As Object
-        Dim txt As String
         Dim timepassed As TimeSpan
 
         ix = 1
@@ -173,8 +168,7 @@ Partial Public Class Form1
         Else
 
             MonthPointsStart = Now
-            txt = "Total Points for this Month"
-            DapiSpeak(txt, 5000)
+            DapiSpeak("Total Points for this Month", 5000)
             MonthPointsEnd = Now
             timepassed = MonthPointsEnd.Subtract(MonthPointsStart)
             Do Until timepassed.TotalMilliseconds >= interval
@@ -186,8 +180,7 @@ Partial Public Class Form1
             Do While ix < Me.rtb_pointsmonth.TextLength
                 MonthPointsStart = Now
                 k = InStr(ix, Me.rtb_pointsmonth.Text, vbLf)
-                txt = Mid$(Me.rtb_pointsmonth.Text, ix, k - ix)
-                DapiSpeak(txt, 5000)
+                DapiSpeak(Mid$(Me.rtb_pointsmonth.Text, ix, k - ix), 5000)
                 MonthPointsEnd = Now
                 timepassed = MonthPointsEnd.Subtract(MonthPointsStart)
                 Do Until timepassed.TotalMilliseconds >= interval
@@ -197,8 +190,7 @@ Partial Public Class Form1
                 Loop
                 ix = k + 1
             Loop
-            txt = " ++ End of Points ++ "
-            DapiSpeak(txt, 5000)
+            DapiSpeak(" ++ End of Points ++ ", 5000)
         End If
         Button_saypoints.Enabled = True
     End Function
@@ -294,7 +286,6 @@ Partial Public Class Form1
         GB_Macros.Enabled = False
         Dim mmark As Integer
         Dim saystuff As String
-        Dim txt As String
         Dim k As Integer
         Dim timepassed As TimeSpan
 
@@ -362,7 +353,7 @@ Partial Public Class Form1
         Dim w As StreamWriter
         Dim s As String
         While x < MacroArray.Length
-            s = s & "@~@" & y.ToString & "@~@"
+            s = s & "@~@" & y & "@~@"
             If MacroArray.GetValue(x) <> Nothing Then
                 s = s + MacroArray.GetValue(x)
             Else
@@ -373,11 +364,11 @@ Partial Public Class Form1
             y = x.ToString
         End While
         y = x.ToString
-        s = s & "@~@" & y.ToString & "@~@"
+        s = s & "@~@" & y & "@~@"
         ' FileMode.Create replaces any existing file.
         fs = New FileStream(filename, FileMode.Create)
         w = New StreamWriter(fs)
-        w.WriteLine(s.ToString)
+        w.WriteLine(s)
         w.Close()
         fs.Close()
 
@@ -393,7 +384,6 @@ Partial Public Class Form1
         Dim fs As FileStream
         Dim tr As StreamReader
         Dim w As String
-        Dim s As String
         Dim x As String
 
         fs = New FileStream(filename, FileMode.Open)
@@ -502,8 +492,7 @@ Partial Public Class Form1
     ''' to GetAClueHost.file under recoverpath.
     ''' </summary>
     Private Sub Button_SaveMacros_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles Button_SaveMacros.Click
-        Dim window As Integer = Convert.ToInt32(NumericUpDown2.Value)
-        MacroArray.SetValue(RichTextBox2.Text, window)
+        MacroArray.SetValue(RichTextBox2.Text, Convert.ToInt32(NumericUpDown2.Value))
         SaveMacrostofile(recoverpath + "\GetAClueHost.file")
         SetMacroToolTips()
     End Sub
@@ -512,8 +501,6 @@ Partial Public Class Form1
         Dim x As Integer
         Dim n As Integer
         Dim s As Integer
-        Dim txt As String
-        Dim timeadd As Integer
         Dim timepassed As TimeSpan
         Dim DrawRandom As Random
         DrawRandom = New Random()
@@ -537,8 +524,7 @@ Partial Public Class Form1
                 If MsgBox("All current Players have been called" & vbLf & "Do you wish to Reset ?", 4) = 6 Then
                     DrawStart = Now
                     Array.Clear(AlreadyWon, 0, AlreadyWon.Length)
-                    txt = "Everyone Called, Resetting List"
-                    DapiSpeak(txt, 5000)
+                    DapiSpeak("Everyone Called, Resetting List", 5000)
                     s = 1
                     DrawEnd = Now
                     timepassed = DrawEnd.Subtract(DrawStart)
@@ -551,8 +537,7 @@ Partial Public Class Form1
             End If
             If s = 1 Then
                 DrawStart = Now
-                txt = "Drawing a Player at Random..."
-                DapiSpeak(txt, 5000)
+                DapiSpeak("Drawing a Player at Random...", 5000)
                 ' Random.Next excludes the upper bound, so x is 1 to 9999. The walk cycles the
                 ' list, counting only players who have not won, and stops on the x-th. With 3
                 ' eligible players and x=4, it lands on the first eligible one again. The check
@@ -587,8 +572,6 @@ Partial Public Class Form1
         Button_DP.Enabled = True
     End Sub
     Private Sub MI_ListAllDPs_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MI_ListAllDPs.Click
-        Dim ltext As String
-        Dim timeadd As Integer
         Dim timepassed As TimeSpan
 
         Dim x As Integer

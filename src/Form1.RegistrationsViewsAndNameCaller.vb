@@ -47,11 +47,8 @@ Partial Public Class Form1
 
     Private Function AskForRegs()
 
-        Dim jjx As String
-        jjx = " ¤ Get A Clue! ¤ "
-        DapiSpeak(jjx, 5000)
-        jjx = "Please register your card now or ESP me a $ to play Manually"
-        DapiSpeak(jjx, 5000)
+        DapiSpeak(" ¤ Get A Clue! ¤ ", 5000)
+        DapiSpeak("Please register your card now or ESP me a $ to play Manually", 5000)
 
     End Function
 
@@ -100,7 +97,7 @@ Partial Public Class Form1
                     ' hostname, ": " and hostername. When no more are found, txtStartPos is one
                     ' past the last match, or still 1 if there was none. Only ESP lines after that
                     ' point are processed.
-                    txtFoundPos = InStr(txtStartPos, RichTextBox1.Text, vbLf & hostname & ": " & hostername.ToString, CompareMethod.Binary)
+                    txtFoundPos = InStr(txtStartPos, RichTextBox1.Text, vbLf & hostname & ": " & hostername, CompareMethod.Binary)
                     If txtFoundPos > 0 Then txtStartPos = txtFoundPos + 1
                 End While
 
@@ -704,10 +701,10 @@ Partial Public Class Form1
             removeavtnum = LB_AllPlayers.SelectedIndex
             removeavt = CStr(LB_AllPlayers.SelectedItem)
 
-            If MsgBox("Are you sure you want to Delete " & removeavt.ToString & " ?", MsgBoxStyle.YesNo) = MsgBoxResult.Yes Then
+            If MsgBox("Are you sure you want to Delete " & removeavt & " ?", MsgBoxStyle.YesNo) = MsgBoxResult.Yes Then
                 ' GetRegs looks for this exact sentence to avoid re-adding the player from an
                 ' earlier registration message.
-                DapiSpeak(removeavt.ToString & " has been removed from the list", 5000)
+                DapiSpeak(removeavt & " has been removed from the list", 5000)
                 ' Only the full list and the to-call list are updated. The called list, the
                 ' free-guess list and the day arrays keep the name.
                 LB_AllPlayers.Items.RemoveAt(removeavtnum)
@@ -735,8 +732,8 @@ Partial Public Class Form1
             removeavtnum = LB_Called.SelectedIndex
             removeavt = CStr(LB_Called.SelectedItem)
 
-            If MsgBox("Are you sure you want to Move " & removeavt.ToString & " back to the 'To Call' list?", MsgBoxStyle.YesNo) = MsgBoxResult.Yes Then
-                DapiSpeak(removeavt.ToString & " has been moved back to the 'To Call' list", 5000)
+            If MsgBox("Are you sure you want to Move " & removeavt & " back to the 'To Call' list?", MsgBoxStyle.YesNo) = MsgBoxResult.Yes Then
+                DapiSpeak(removeavt & " has been moved back to the 'To Call' list", 5000)
                 LB_Called.Items.RemoveAt(removeavtnum)
                 ' The player is re-queued only when no other copy is left in the called list and
                 ' the player is still registered.
@@ -761,8 +758,8 @@ Partial Public Class Form1
             removeavtnum = LB_LeftToCall.SelectedIndex
             removeavt = CStr(LB_LeftToCall.SelectedItem)
 
-            If MsgBox("Are you sure you want to remove " & removeavt.ToString & " from the To-Call list ?", MsgBoxStyle.YesNo) = MsgBoxResult.Yes Then
-                DapiSpeak(removeavt.ToString & " has been removed from the 'To Call' list", 5000)
+            If MsgBox("Are you sure you want to remove " & removeavt & " from the To-Call list ?", MsgBoxStyle.YesNo) = MsgBoxResult.Yes Then
+                DapiSpeak(removeavt & " has been removed from the 'To Call' list", 5000)
                 LB_LeftToCall.Items.RemoveAt(removeavtnum)
             End If
 
@@ -785,8 +782,8 @@ Partial Public Class Form1
             removeavtnum = LB_UsedFreeGuess.SelectedIndex
             removeavt = CStr(LB_UsedFreeGuess.SelectedItem)
 
-            If MsgBox("Are you sure you want to remove " & removeavt.ToString & "'s Free Guess ?", MsgBoxStyle.YesNo) = MsgBoxResult.Yes Then
-                DapiSpeak(removeavt.ToString & " has has their Free Guess removed, they may now guess again", 5000)
+            If MsgBox("Are you sure you want to remove " & removeavt & "'s Free Guess ?", MsgBoxStyle.YesNo) = MsgBoxResult.Yes Then
+                DapiSpeak(removeavt & " has has their Free Guess removed, they may now guess again", 5000)
                 ' Removing the name from the used-free-guess list is what lets the player guess
                 ' again.
                 LB_UsedFreeGuess.Items.RemoveAt(removeavtnum)
@@ -848,7 +845,7 @@ Partial Public Class Form1
                 ' a comma, e.g. "ñNewboard1::a,b,c,".
                 rx = "ñNewboard" & m.ToString() & "::"
                 For p = 0 To LV_GameBoard(m).Items.Count - 1
-                    rx = rx & LV_GameBoard(m).Items(p).SubItems(0).Text.ToString() & ","
+                    rx = rx & LV_GameBoard(m).Items(p).SubItems(0).Text & ","
                 Next
                 SayBoardStart = Now()
                 DapiSpeak(rx, 5000)

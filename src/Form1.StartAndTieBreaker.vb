@@ -228,10 +228,9 @@ Partial Public Class Form1
 
     Private Sub NumericUpDown2_ValueChanged(sender As Object, e As EventArgs) Handles NumericUpDown2.ValueChanged
         Dim i As Integer = Convert.ToInt32(NumericUpDown2.Value)
-        Dim t As String = CStr(i)
         ' The control's value is used directly as the MacroArray index.
         RichTextBox2.Text = CStr(MacroArray.GetValue(i))
-        GroupBox_Macro.Text = "Macro " & t
+        GroupBox_Macro.Text = "Macro " & i
 
     End Sub
 
@@ -252,9 +251,8 @@ Partial Public Class Form1
         End If
         For i = 0 To TBArray(TBAN).Length - 1
             If Not TBArray(TBAN).GetValue(i) = Nothing Then
-                Dim j As String = CStr(TBArray2(TBAN).GetValue(i))
                 ' The "number - name" format must match the lookup in Button_GetNumbers_Click.
-                CheckedListBox1.Items.Add(j & " - " + TBArray(TBAN).GetValue(i))
+                CheckedListBox1.Items.Add(CStr(TBArray2(TBAN).GetValue(i)) & " - " + TBArray(TBAN).GetValue(i))
             End If
         Next
         Button_TieBreaker.Enabled = True
@@ -477,7 +475,7 @@ Partial Public Class Form1
         Next
         ' Returns 0 when the word has no digits, which callers reject as out of range.
         If NewWord = "" Then Return 0
-        Return CStr(NewWord)
+        Return NewWord
 
     End Function
 

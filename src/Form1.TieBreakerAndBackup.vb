@@ -168,7 +168,7 @@ Partial Public Class Form1
         GameboardData = GameboardData & "Round Number = " & RoundNumber.ToString & vbLf
         For x = 0 To 9
             GameboardData = GameboardData & "StatusBar" & x.ToString & " = " & _
-            CStr(StatusBar1.Panels(x).Text.ToString) & vbLf
+            StatusBar1.Panels(x).Text & vbLf
         Next
         GameboardData = GameboardData & "GB_DiceRolls = " & GB_DiceRolls.Enabled.ToString & vbLf
         GameboardData = GameboardData & "GB_Guess = " & GB_Guess.Enabled.ToString & vbLf
@@ -178,10 +178,10 @@ Partial Public Class Form1
         GameboardData = GameboardData & "Button_GiveRoomClue = " & Button_GiveRoomClue.Enabled.ToString & vbLf
         GameboardData = GameboardData & "Button_GiveWeaponClue = " & Button_GiveWeaponClue.Enabled.ToString & vbLf
 
-        GameboardData = GameboardData & "Player = " & CStr(TB_Player.Text.ToString) & vbLf
+        GameboardData = GameboardData & "Player = " & TB_Player.Text & vbLf
         For x = 0 To AlreadyWon.Length - 1
             If AlreadyWon.GetValue(x) <> Nothing Then
-                GameboardData = GameboardData & "DP Winner = " & CStr(AlreadyWon.GetValue(x).ToString) & vbLf
+                GameboardData = GameboardData & "DP Winner = " & AlreadyWon.GetValue(x).ToString & vbLf
             End If
         Next
         For x = 0 To LB_AllPlayers.Items.Count - 1
@@ -198,10 +198,10 @@ Partial Public Class Form1
         Next
         For x = 0 To 2
             If LastClue.GetValue(x) <> Nothing Then
-                GameboardData = GameboardData & "LastClue" & x.ToString & " = " & CStr(LastClue.GetValue(x).ToString) & vbLf
+                GameboardData = GameboardData & "LastClue" & x.ToString & " = " & LastClue.GetValue(x).ToString & vbLf
             End If
         Next
-        GameboardData = GameboardData & "LastScore = " & LastScore.ToString & vbLf
+        GameboardData = GameboardData & "LastScore = " & LastScore & vbLf
         If GameSolved = True Then
             GameboardData = GameboardData & "Game Solved = True" & vbLf
         Else

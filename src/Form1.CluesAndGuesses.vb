@@ -14,16 +14,16 @@ Partial Public Class Form1
     ''' </summary>
     Private Function FreeClue()
         ' Check to see if a private clue is free to give out
-        If StatusBar1.Panels(9).Text = "0" Then
+        If SBP_CluesLeftAmount.Text = "0" Then
             If MsgBox("There are no clues left to give out, do you want to clear the Private Clues?", MsgBoxStyle.YesNo) = MsgBoxResult.Yes Then
                 ClearPrivateClues()
                 CountClues()
             Else
-                StatusBar1.Panels(9).Text = "N/A"
+                SBP_CluesLeftAmount.Text = "N/A"
             End If
         End If
 
-        If StatusBar1.Panels(9).Text <> "N/A" Then
+        If SBP_CluesLeftAmount.Text <> "N/A" Then
 
             ' Pick a random clue type (1-4), exculding clue types which are fully private
             Dim HasBlankClue(4) As Boolean
@@ -148,9 +148,9 @@ Partial Public Class Form1
     End Sub
 
     ''' <summary>
-    ''' The chosen list must have a blank clue, or the draw loop never ends. A panel 5 value of 1 or
-    ''' 3 gives the clue privately and 2 or 4 publicly. Any other value announces the category only
-    ''' and marks no clue.
+    ''' The chosen list must have a blank clue, or the draw loop never ends. A SBP_RollValue value of
+    ''' 1 or 3 gives the clue privately and 2 or 4 publicly. Any other value announces the category
+    ''' only and marks no clue.
     ''' </summary>
     Private Function SayClue(ByVal ClueNo As Integer)
 
@@ -185,7 +185,7 @@ Partial Public Class Form1
                 LastClue.SetValue("Weapons", 0)
         End Select
 
-        Select Case StatusBar1.Panels(5).Text
+        Select Case SBP_RollValue.Text
             Case "1", "3"
                 LV_GameBoard(ClueNo).Items(ClueSelected).SubItems(1).Text = "private"
                 DapiESP(TB_Player.Text, "Your clue is " & LV_GameBoard(ClueNo).Items(ClueSelected).SubItems(0).Text, 5000)
@@ -411,10 +411,10 @@ Partial Public Class Form1
     Private Sub Button_CheckGuess_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button_CheckGuess.Click
 
         Dim callpos As String
-        callpos = StatusBar1.Panels(5).Text
+        callpos = SBP_RollValue.Text
         If callpos = "N/A" Then
-            ' The free guess is offered only when panel 5 reads N/A and the player is not yet in
-            ' LB_UsedFreeGuess.
+            ' The free guess is offered only when SBP_RollValue reads N/A and the player is not yet
+            ' in LB_UsedFreeGuess.
             If LB_UsedFreeGuess.Items.IndexOf(TB_Player.Text) = -1 Then
                 If MsgBox("Does the player want to use their Free Guess?", MsgBoxStyle.YesNo) = MsgBoxResult.Yes Then
                     callpos = "FreeGuess"

@@ -279,8 +279,8 @@ Partial Public Class Form1
             If NUD_GiveFreeFor.Value >= RoundNumber Then
                 Call FreeClue()
             End If
-            ' Panel 5 shows the last roll, and reads N/A until this player rolls.
-            StatusBar1.Panels(5).Text = "N/A"
+            ' SBP_RollValue shows the last roll, and reads N/A until this player rolls.
+            SBP_RollValue.Text = "N/A"
             Call RunBackUp()
         Else
             If LB_AllPlayers.Items.Count > 0 Then
@@ -307,7 +307,7 @@ Partial Public Class Form1
                     End If
                     TB_Player.Clear()
                     RoundNumber = RoundNumber + 1
-                    StatusBar1.Panels(3).Text = RoundNumber.ToString
+                    SBP_RoundNo.Text = RoundNumber.ToString
                     Label_Round.Text = "Round Number = " & RoundNumber.ToString
                     Call RunBackUp()
                 End If
@@ -398,7 +398,7 @@ Partial Public Class Form1
         Dim DiffTime As TimeSpan
 
         GB_DiceRolls.Enabled = False
-        StatusBar1.Panels(5).Text = Roll.ToString
+        SBP_RollValue.Text = Roll.ToString
 
         PDate4 = Now
         If Hoster = True Then
@@ -485,28 +485,29 @@ Partial Public Class Form1
                 End If
             Next
         Next
-        StatusBar1.Panels(7).Text = PubCount.ToString
+        SBP_PublicClueGiven.Text = PubCount.ToString
 
-        ' Once panel 9 reads N/A it is left alone, so the no-clues state survives recounts.
-        If StatusBar1.Panels(9).Text <> "N/A" Then
-            StatusBar1.Panels(9).Text = QueCount.ToString
+        ' Once SBP_CluesLeftAmount reads N/A it is left alone, so the no-clues state survives
+        ' recounts.
+        If SBP_CluesLeftAmount.Text <> "N/A" Then
+            SBP_CluesLeftAmount.Text = QueCount.ToString
         End If
     End Function
     Private Function ListClueChoice()
         Dim Conta1 As Integer
         Dim Conta2 As Integer
 
-        ' Panel 9 at 0 means no unassigned clues remain; declining to clear sets it to N/A, which
-        ' stops further clues.
-        If StatusBar1.Panels(9).Text = "0" Then
+        ' SBP_CluesLeftAmount at 0 means no unassigned clues remain; declining to clear sets it to
+        ' N/A, which stops further clues.
+        If SBP_CluesLeftAmount.Text = "0" Then
             If MsgBox("There are no clues left to give out, do you want to clear the Private Clues?", MsgBoxStyle.YesNo) = MsgBoxResult.Yes Then
                 Call ClearPrivateClues()
                 Call CountClues()
             Else
-                StatusBar1.Panels(9).Text = "N/A"
+                SBP_CluesLeftAmount.Text = "N/A"
             End If
         End If
-        If StatusBar1.Panels(9).Text = "N/A" Then
+        If SBP_CluesLeftAmount.Text = "N/A" Then
             Call DapiSpeak(" * Sorry there are no clues left to give * ", 5000)
         Else
             Dim Listout As String = " * Player can pick from "
@@ -553,15 +554,15 @@ Partial Public Class Form1
         Dim Conta1 As Integer
         Dim Conta2 As Integer
 
-        If StatusBar1.Panels(9).Text = "0" Then
+        If SBP_CluesLeftAmount.Text = "0" Then
             If MsgBox("There are no clues left to give out, do you want to clear the Private Clues?", MsgBoxStyle.YesNo) = MsgBoxResult.Yes Then
                 Call ClearPrivateClues()
                 Call CountClues()
             Else
-                StatusBar1.Panels(9).Text = "N/A"
+                SBP_CluesLeftAmount.Text = "N/A"
             End If
         End If
-        If StatusBar1.Panels(9).Text = "N/A" Then
+        If SBP_CluesLeftAmount.Text = "N/A" Then
             Call DapiSpeak(" * Sorry there are no clues left to give * ", 5000)
         Else
             For Conta1 = 1 To 4
@@ -582,7 +583,7 @@ Partial Public Class Form1
             ' stops on the flagged one where the count reaches zero. For example, with only 2 and
             ' 4 flagged and a count of 3, category 2 brings it to 2, category 4 to 1, then
             ' category 2 to 0, so 2 is chosen. The loop ends only if at least one category is
-            ' flagged, which the panel 9 check above is relied on to ensure.
+            ' flagged, which the SBP_CluesLeftAmount check above is relied on to ensure.
             Conta2 = randObj.Next(10, 300)
             Do While Conta2 > 0
                 If HasBlankClue.GetValue(Conta1) = True Then

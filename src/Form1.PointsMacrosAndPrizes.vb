@@ -222,8 +222,7 @@ Partial Public Class Form1
         Dim n As Integer
         Dim DayPoints As Integer
         Dim MonthPoints As Integer
-        ' Style 4 shows Yes/No buttons, and 6 is the value returned for Yes.
-        If MsgBox("Are You Sure you want to Move the Points to the Monthly Total ?", 4) = 6 Then
+        If MsgBox("Are You Sure you want to Move the Points to the Monthly Total ?", MsgBoxStyle.YesNo) = MsgBoxResult.Yes Then
 
             ' The day text is copied into the weekly log with a timestamp before the day arrays
             ' are cleared below.
@@ -521,7 +520,7 @@ Partial Public Class Form1
             ' Every listed player has already won. A draw only happens if the host resets the
             ' winners list; answering No leaves s at 0.
             If s = 0 Then
-                If MsgBox("All current Players have been called" & vbLf & "Do you wish to Reset ?", 4) = 6 Then
+                If MsgBox("All current Players have been called" & vbLf & "Do you wish to Reset ?", MsgBoxStyle.YesNo) = MsgBoxResult.Yes Then
                     DrawStart = Now
                     Array.Clear(AlreadyWon, 0, AlreadyWon.Length)
                     DapiSpeak("Everyone Called, Resetting List", 5000)

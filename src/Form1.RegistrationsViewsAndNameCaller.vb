@@ -189,7 +189,7 @@ Partial Public Class Form1
         ReSort_Points()
         RunBackUp()
 
-        StatusBar1.Panels(1).Text = LB_AllPlayers.Items.Count.ToString()
+        SBP_PlayerCount.Text = LB_AllPlayers.Items.Count.ToString()
     End Function
 #End Region
 
@@ -716,7 +716,7 @@ Partial Public Class Form1
 
             ' The backup runs whether or not the removal was confirmed.
             RunBackUp()
-            StatusBar1.Panels(1).Text = LB_AllPlayers.Items.Count.ToString()
+            SBP_PlayerCount.Text = LB_AllPlayers.Items.Count.ToString()
         Else
             MsgBox("No Avie Selected")
         End If
@@ -822,7 +822,7 @@ Partial Public Class Form1
 
             ' Counted again here, as the board may have been loaded or edited after Start.
             CountClues()
-            If StatusBar1.Panels(9).Text = "28" Then
+            If SBP_CluesLeftAmount.Text = "28" Then
                 MakeAnswer()
             End If
 

@@ -132,7 +132,7 @@ Partial Public Class Form1
                     HostSearchEnd = Now()
                     Diff = HostSearchEnd.Subtract(HostSearchStart)
                 End While
-                StatusBar1.Panels(3).Text = RoundNumber.ToString
+                SBP_RoundNo.Text = RoundNumber.ToString
                 Label_Round.Text = "Round Number = " & RoundNumber.ToString()
                 AskForRegs()
             End If

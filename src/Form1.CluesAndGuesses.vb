@@ -226,18 +226,18 @@ Partial Public Class Form1
             Dim Buffer As Object
             Dim Found As Boolean = False
             Dim ESPGuess As Boolean = False
-            RichTextBox1.Clear()
+            RTB_ChatText.Clear()
             ' A buffer of 32678 null characters and its length go to DapiGetText. A result under 5
             ' characters is treated as a time-out.
             Buffer = New String(Chr(0), 32678)
-            RichTextBox1.Text = DapiGetText(CType(Buffer, String), Len(Buffer), 5000)
-            If RichTextBox1.TextLength < 5 Then
+            RTB_ChatText.Text = DapiGetText(CType(Buffer, String), Len(Buffer), 5000)
+            If RTB_ChatText.TextLength < 5 Then
                 MsgBox("DapiTimeOut - No Text Grabbed")
             Else
 
                 Dim CurrentLoop As Integer
 
-                CurrentLoop = RichTextBox1.TextLength
+                CurrentLoop = RTB_ChatText.TextLength
 
                 Dim SpeakGuess As Integer           ' Charcter # of where the last speak guess starts 
                 Dim ESPGuessLine As Integer         ' Charcter # of where the last ESP Guess starts
@@ -249,8 +249,8 @@ Partial Public Class Form1
                 ' player's name from matching. The later of the two matches wins.
                 While CurrentLoop > 0 And Found = False
 
-                    ESPGuessLine = InStrRev(RichTextBox1.Text, ControlChars.Lf & "ESP from " & TB_Player.Text & ": ", CurrentLoop)
-                    SpeakGuess = InStrRev(RichTextBox1.Text, ControlChars.Lf & TB_Player.Text & ": ", CurrentLoop)
+                    ESPGuessLine = InStrRev(RTB_ChatText.Text, ControlChars.Lf & "ESP from " & TB_Player.Text & ": ", CurrentLoop)
+                    SpeakGuess = InStrRev(RTB_ChatText.Text, ControlChars.Lf & TB_Player.Text & ": ", CurrentLoop)
                     If SpeakGuess > ESPGuessLine Then
 
                         CurrentLoop = SpeakGuess
@@ -261,15 +261,15 @@ Partial Public Class Form1
                         ESPGuess = True
                     End If
                     If CurrentLoop > 0 Then
-                        StartofLine = InStr(CurrentLoop, RichTextBox1.Text, ": ") + 2
+                        StartofLine = InStr(CurrentLoop, RTB_ChatText.Text, ": ") + 2
                         ' The guess runs from after the first ": " up to the line feed that ends
                         ' the line, or to the end of the text when the line has none.
-                        EndofLine = InStr(StartofLine, RichTextBox1.Text, ControlChars.Lf)
-                        If EndofLine = 0 Then EndofLine = RichTextBox1.TextLength + 1
+                        EndofLine = InStr(StartofLine, RTB_ChatText.Text, ControlChars.Lf)
+                        If EndofLine = 0 Then EndofLine = RTB_ChatText.TextLength + 1
                         If ESPGuess = True Then
-                            Found = CheckValidESPGuess(Mid(RichTextBox1.Text, StartofLine, EndofLine - StartofLine))
+                            Found = CheckValidESPGuess(Mid(RTB_ChatText.Text, StartofLine, EndofLine - StartofLine))
                         Else
-                            Found = CheckValidSpeakGuess(Mid(RichTextBox1.Text, StartofLine, EndofLine - StartofLine))
+                            Found = CheckValidSpeakGuess(Mid(RTB_ChatText.Text, StartofLine, EndofLine - StartofLine))
                         End If
                         ' Stepping back one character puts the next InStrRev before this line's
                         ' line feed, so an invalid guess falls through to the player's previous

@@ -6,7 +6,7 @@ Partial Public Class Form1
     <System.Diagnostics.DebuggerStepThrough()> Private Sub InitializeComponent()
         Me.components = New System.ComponentModel.Container
         Dim resources As System.Resources.ResourceManager = New System.Resources.ResourceManager(GetType(Form1))
-        Me.RichTextBox1 = New System.Windows.Forms.RichTextBox
+        Me.RTB_ChatText = New System.Windows.Forms.RichTextBox
         Me.delay_num = New System.Windows.Forms.ComboBox
         Me.GB_Points = New System.Windows.Forms.GroupBox
         Me.Button_pointsday = New System.Windows.Forms.Button
@@ -31,10 +31,10 @@ Partial Public Class Form1
         Me.NUD_pointschange = New System.Windows.Forms.NumericUpDown
         Me.Label2 = New System.Windows.Forms.Label
         Me.GroupBox_Macro = New System.Windows.Forms.GroupBox
-        Me.NumericUpDown2 = New System.Windows.Forms.NumericUpDown
-        Me.CheckBox1 = New System.Windows.Forms.CheckBox
-        Me.TextBox3 = New System.Windows.Forms.TextBox
-        Me.RichTextBox2 = New System.Windows.Forms.RichTextBox
+        Me.NUD_MacroNo = New System.Windows.Forms.NumericUpDown
+        Me.CB_ESPMacro = New System.Windows.Forms.CheckBox
+        Me.TB_ESPMacroTo = New System.Windows.Forms.TextBox
+        Me.RTB_Macro = New System.Windows.Forms.RichTextBox
         Me.Button_MacroExit = New System.Windows.Forms.Button
         Me.Button_SaveMacros = New System.Windows.Forms.Button
         Me.Button_macro1 = New System.Windows.Forms.Button
@@ -52,7 +52,7 @@ Partial Public Class Form1
         Me.Button_macro8 = New System.Windows.Forms.Button
         Me.Button_TieBreaker = New System.Windows.Forms.Button
         Me.CM_TieBreaker = New System.Windows.Forms.ContextMenu
-        Me.MenuItem1 = New System.Windows.Forms.MenuItem
+        Me.MI_ESPNeedsToPick = New System.Windows.Forms.MenuItem
         Me.TB_Temp = New System.Windows.Forms.TextBox
         Me.RTB_TieBreaker = New System.Windows.Forms.RichTextBox
         Me.Button_ExitTie = New System.Windows.Forms.Button
@@ -61,7 +61,7 @@ Partial Public Class Form1
         Me.CM_AutoFill = New System.Windows.Forms.ContextMenu
         Me.MI_AutoFill = New System.Windows.Forms.MenuItem
         Me.Button_PickNumber = New System.Windows.Forms.Button
-        Me.CheckedListBox1 = New System.Windows.Forms.CheckedListBox
+        Me.CLB_TieBreaker = New System.Windows.Forms.CheckedListBox
         Me.Button_ListWhoCanAnswer = New System.Windows.Forms.Button
         Me.Button_NeedsToAnswer = New System.Windows.Forms.Button
         Me.Button_ReSetTie = New System.Windows.Forms.Button
@@ -184,7 +184,7 @@ Partial Public Class Form1
         CType(Me.NUD_manualadd, System.ComponentModel.ISupportInitialize).BeginInit()
         CType(Me.NUD_pointschange, System.ComponentModel.ISupportInitialize).BeginInit()
         Me.GroupBox_Macro.SuspendLayout()
-        CType(Me.NumericUpDown2, System.ComponentModel.ISupportInitialize).BeginInit()
+        CType(Me.NUD_MacroNo, System.ComponentModel.ISupportInitialize).BeginInit()
         Me.GB_TieBreaker.SuspendLayout()
         Me.GB_Settings.SuspendLayout()
         CType(Me.NUD_ListTopPlayers, System.ComponentModel.ISupportInitialize).BeginInit()
@@ -211,15 +211,15 @@ Partial Public Class Form1
         Me.GB_EditGameBoard.SuspendLayout()
         Me.SuspendLayout()
         '
-        'RichTextBox1
+        'RTB_ChatText
         '
-        Me.RichTextBox1.Location = New System.Drawing.Point(696, 272)
-        Me.RichTextBox1.Name = "RichTextBox1"
-        Me.RichTextBox1.ReadOnly = True
-        Me.RichTextBox1.Size = New System.Drawing.Size(88, 24)
-        Me.RichTextBox1.TabIndex = 46
-        Me.RichTextBox1.TabStop = False
-        Me.RichTextBox1.Text = "RichTextBox1"
+        Me.RTB_ChatText.Location = New System.Drawing.Point(696, 272)
+        Me.RTB_ChatText.Name = "RTB_ChatText"
+        Me.RTB_ChatText.ReadOnly = True
+        Me.RTB_ChatText.Size = New System.Drawing.Size(88, 24)
+        Me.RTB_ChatText.TabIndex = 46
+        Me.RTB_ChatText.TabStop = False
+        Me.RTB_ChatText.Text = "RichTextBox1"
         '
         'delay_num
         '
@@ -437,10 +437,10 @@ Partial Public Class Form1
         '
         'GroupBox_Macro
         '
-        Me.GroupBox_Macro.Controls.Add(Me.NumericUpDown2)
-        Me.GroupBox_Macro.Controls.Add(Me.CheckBox1)
-        Me.GroupBox_Macro.Controls.Add(Me.TextBox3)
-        Me.GroupBox_Macro.Controls.Add(Me.RichTextBox2)
+        Me.GroupBox_Macro.Controls.Add(Me.NUD_MacroNo)
+        Me.GroupBox_Macro.Controls.Add(Me.CB_ESPMacro)
+        Me.GroupBox_Macro.Controls.Add(Me.TB_ESPMacroTo)
+        Me.GroupBox_Macro.Controls.Add(Me.RTB_Macro)
         Me.GroupBox_Macro.Controls.Add(Me.Button_MacroExit)
         Me.GroupBox_Macro.Controls.Add(Me.Button_SaveMacros)
         Me.GroupBox_Macro.Enabled = False
@@ -451,40 +451,40 @@ Partial Public Class Form1
         Me.GroupBox_Macro.TabStop = False
         Me.GroupBox_Macro.Text = "Macro 1"
         '
-        'NumericUpDown2
+        'NUD_MacroNo
         '
-        Me.NumericUpDown2.Location = New System.Drawing.Point(64, 216)
-        Me.NumericUpDown2.Maximum = New Decimal(New Integer() {8, 0, 0, 0})
-        Me.NumericUpDown2.Minimum = New Decimal(New Integer() {1, 0, 0, 0})
-        Me.NumericUpDown2.Name = "NumericUpDown2"
-        Me.NumericUpDown2.Size = New System.Drawing.Size(40, 20)
-        Me.NumericUpDown2.TabIndex = 5
-        Me.NumericUpDown2.Value = New Decimal(New Integer() {1, 0, 0, 0})
+        Me.NUD_MacroNo.Location = New System.Drawing.Point(64, 216)
+        Me.NUD_MacroNo.Maximum = New Decimal(New Integer() {8, 0, 0, 0})
+        Me.NUD_MacroNo.Minimum = New Decimal(New Integer() {1, 0, 0, 0})
+        Me.NUD_MacroNo.Name = "NUD_MacroNo"
+        Me.NUD_MacroNo.Size = New System.Drawing.Size(40, 20)
+        Me.NUD_MacroNo.TabIndex = 5
+        Me.NUD_MacroNo.Value = New Decimal(New Integer() {1, 0, 0, 0})
         '
-        'CheckBox1
+        'CB_ESPMacro
         '
-        Me.CheckBox1.Font = New System.Drawing.Font("Microsoft Sans Serif", 7.0!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
-        Me.CheckBox1.Location = New System.Drawing.Point(104, 192)
-        Me.CheckBox1.Name = "CheckBox1"
-        Me.CheckBox1.Size = New System.Drawing.Size(48, 24)
-        Me.CheckBox1.TabIndex = 4
-        Me.CheckBox1.Text = "ESP"
+        Me.CB_ESPMacro.Font = New System.Drawing.Font("Microsoft Sans Serif", 7.0!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        Me.CB_ESPMacro.Location = New System.Drawing.Point(104, 192)
+        Me.CB_ESPMacro.Name = "CB_ESPMacro"
+        Me.CB_ESPMacro.Size = New System.Drawing.Size(48, 24)
+        Me.CB_ESPMacro.TabIndex = 4
+        Me.CB_ESPMacro.Text = "ESP"
         '
-        'TextBox3
+        'TB_ESPMacroTo
         '
-        Me.TextBox3.Location = New System.Drawing.Point(8, 192)
-        Me.TextBox3.Name = "TextBox3"
-        Me.TextBox3.Size = New System.Drawing.Size(88, 20)
-        Me.TextBox3.TabIndex = 3
-        Me.TextBox3.Text = ""
+        Me.TB_ESPMacroTo.Location = New System.Drawing.Point(8, 192)
+        Me.TB_ESPMacroTo.Name = "TB_ESPMacroTo"
+        Me.TB_ESPMacroTo.Size = New System.Drawing.Size(88, 20)
+        Me.TB_ESPMacroTo.TabIndex = 3
+        Me.TB_ESPMacroTo.Text = ""
         '
-        'RichTextBox2
+        'RTB_Macro
         '
-        Me.RichTextBox2.Location = New System.Drawing.Point(8, 16)
-        Me.RichTextBox2.Name = "RichTextBox2"
-        Me.RichTextBox2.Size = New System.Drawing.Size(144, 176)
-        Me.RichTextBox2.TabIndex = 2
-        Me.RichTextBox2.Text = "RichTextBox2"
+        Me.RTB_Macro.Location = New System.Drawing.Point(8, 16)
+        Me.RTB_Macro.Name = "RTB_Macro"
+        Me.RTB_Macro.Size = New System.Drawing.Size(144, 176)
+        Me.RTB_Macro.TabIndex = 2
+        Me.RTB_Macro.Text = "RichTextBox2"
         '
         'Button_MacroExit
         '
@@ -619,12 +619,12 @@ Partial Public Class Form1
         '
         'CM_TieBreaker
         '
-        Me.CM_TieBreaker.MenuItems.AddRange(New System.Windows.Forms.MenuItem() {Me.MenuItem1})
+        Me.CM_TieBreaker.MenuItems.AddRange(New System.Windows.Forms.MenuItem() {Me.MI_ESPNeedsToPick})
         '
-        'MenuItem1
+        'MI_ESPNeedsToPick
         '
-        Me.MenuItem1.Index = 0
-        Me.MenuItem1.Text = "ESP Who still needs to Pick"
+        Me.MI_ESPNeedsToPick.Index = 0
+        Me.MI_ESPNeedsToPick.Text = "ESP Who still needs to Pick"
         '
         'TB_Temp
         '
@@ -693,13 +693,13 @@ Partial Public Class Form1
         Me.Button_PickNumber.TabIndex = 9
         Me.Button_PickNumber.Text = "Pick a Number"
         '
-        'CheckedListBox1
+        'CLB_TieBreaker
         '
-        Me.CheckedListBox1.Location = New System.Drawing.Point(8, 64)
-        Me.CheckedListBox1.Name = "CheckedListBox1"
-        Me.CheckedListBox1.Size = New System.Drawing.Size(144, 94)
-        Me.CheckedListBox1.TabIndex = 17
-        Me.CheckedListBox1.ThreeDCheckBoxes = True
+        Me.CLB_TieBreaker.Location = New System.Drawing.Point(8, 64)
+        Me.CLB_TieBreaker.Name = "CLB_TieBreaker"
+        Me.CLB_TieBreaker.Size = New System.Drawing.Size(144, 94)
+        Me.CLB_TieBreaker.TabIndex = 17
+        Me.CLB_TieBreaker.ThreeDCheckBoxes = True
         '
         'Button_ListWhoCanAnswer
         '
@@ -738,7 +738,7 @@ Partial Public Class Form1
         Me.GB_TieBreaker.Controls.Add(Me.Button_StartTie)
         Me.GB_TieBreaker.Controls.Add(Me.Button_GetNumbers)
         Me.GB_TieBreaker.Controls.Add(Me.Button_PickNumber)
-        Me.GB_TieBreaker.Controls.Add(Me.CheckedListBox1)
+        Me.GB_TieBreaker.Controls.Add(Me.CLB_TieBreaker)
         Me.GB_TieBreaker.Controls.Add(Me.Button_ListWhoCanAnswer)
         Me.GB_TieBreaker.Controls.Add(Me.Button_NeedsToAnswer)
         Me.GB_TieBreaker.Controls.Add(Me.Button_ReSetTie)
@@ -1700,7 +1700,7 @@ Partial Public Class Form1
         Me.Controls.Add(Me.Button_DP)
         Me.Controls.Add(Me.Button_TieBreaker)
         Me.Controls.Add(Me.TB_Temp)
-        Me.Controls.Add(Me.RichTextBox1)
+        Me.Controls.Add(Me.RTB_ChatText)
         Me.Controls.Add(Me.RTB_FileTemp)
         Me.Controls.Add(Me.Label_Round)
         Me.Controls.Add(Me.GB_DiceRolls)
@@ -1733,7 +1733,7 @@ Partial Public Class Form1
         CType(Me.NUD_manualadd, System.ComponentModel.ISupportInitialize).EndInit()
         CType(Me.NUD_pointschange, System.ComponentModel.ISupportInitialize).EndInit()
         Me.GroupBox_Macro.ResumeLayout(False)
-        CType(Me.NumericUpDown2, System.ComponentModel.ISupportInitialize).EndInit()
+        CType(Me.NUD_MacroNo, System.ComponentModel.ISupportInitialize).EndInit()
         Me.GB_TieBreaker.ResumeLayout(False)
         Me.GB_Settings.ResumeLayout(False)
         CType(Me.NUD_ListTopPlayers, System.ComponentModel.ISupportInitialize).EndInit()

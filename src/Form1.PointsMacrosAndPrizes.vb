@@ -304,10 +304,10 @@ Partial Public Class Form1
                         ' Empty lines (two vbLf in a row) are skipped.
                         If (k - mmark) > 0 Then
                             MacroStart = Now
-                            ' When CheckBox1 is ticked and TextBox3 holds a name, each line goes
-                            ' to that name through DapiESP instead of DapiSpeak.
-                            If CheckBox1.Checked = True And TextBox3.TextLength >= 1 Then
-                                DapiESP(TextBox3.Text, Mid$(saystuff, mmark, k - mmark), 60000)
+                            ' When CB_ESPMacro is ticked and TB_ESPMacroTo holds a name, each line
+                            ' goes to that name through DapiESP instead of DapiSpeak.
+                            If CB_ESPMacro.Checked = True And TB_ESPMacroTo.TextLength >= 1 Then
+                                DapiESP(TB_ESPMacroTo.Text, Mid$(saystuff, mmark, k - mmark), 60000)
                             Else
                                 DapiSpeak(Mid$(saystuff, mmark, k - mmark), 60000)
                             End If
@@ -323,8 +323,8 @@ Partial Public Class Form1
                         If Not Mid$(saystuff, mmark, 1) = vbLf Then
 
                             MacroStart = Now
-                            If CheckBox1.Checked = True And TextBox3.TextLength >= 1 Then
-                                DapiESP(TextBox3.Text, Mid$(saystuff, mmark), 60000)
+                            If CB_ESPMacro.Checked = True And TB_ESPMacroTo.TextLength >= 1 Then
+                                DapiESP(TB_ESPMacroTo.Text, Mid$(saystuff, mmark), 60000)
                             Else
                                 DapiSpeak(Mid$(saystuff, mmark), 60000)
                             End If
@@ -417,10 +417,10 @@ Partial Public Class Form1
             End While
         End If
 
-        NumericUpDown2.Value = 1
+        NUD_MacroNo.Value = 1
         ' Buttons use slots 1 to 9, so the editor opens on slot 1. Slot 0 is saved and loaded but
         ' not shown.
-        RichTextBox2.Text = MacroArray.GetValue(1)
+        RTB_Macro.Text = MacroArray.GetValue(1)
         GroupBox_Macro.Text = "Macro 1"
         SetMacroToolTips()
 
@@ -487,11 +487,11 @@ Partial Public Class Form1
 
     End Function
     ''' <summary>
-    ''' The editor text goes into the slot chosen in NumericUpDown2. The whole array is then written
+    ''' The editor text goes into the slot chosen in NUD_MacroNo. The whole array is then written
     ''' to GetAClueHost.file under recoverpath.
     ''' </summary>
     Private Sub Button_SaveMacros_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles Button_SaveMacros.Click
-        MacroArray.SetValue(RichTextBox2.Text, Convert.ToInt32(NumericUpDown2.Value))
+        MacroArray.SetValue(RTB_Macro.Text, Convert.ToInt32(NUD_MacroNo.Value))
         SaveMacrostofile(recoverpath + "\GetAClueHost.file")
         SetMacroToolTips()
     End Sub

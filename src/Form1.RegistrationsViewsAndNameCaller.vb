@@ -70,18 +70,18 @@ Partial Public Class Form1
 
             '<Prepare For VZone Grabbing>
 
-            RichTextBox1.Clear()
+            RTB_ChatText.Clear()
 
             Dim Buffer As Object
             ' Buffer of null characters for DapiGetText to fill; its length is passed with it.
             Buffer = New String(CChar(vbNullChar), 32678)
-            RichTextBox1.Text = DapiGetText(Buffer, Len(Buffer), 5000)
+            RTB_ChatText.Text = DapiGetText(Buffer, Len(Buffer), 5000)
 
             '</Prepare For VZone Grabbing>
 
 
             'CHECK THAT IF WE TRIED TO GRAB TEXT THAT IT IN FACT TIMED-OUT...
-            If RichTextBox1.TextLength < 5 Then
+            If RTB_ChatText.TextLength < 5 Then
                 MsgBox("DapiTimeOut - No Text Grabbed")
             Else
 
@@ -97,7 +97,7 @@ Partial Public Class Form1
                     ' hostname, ": " and hostername. When no more are found, txtStartPos is one
                     ' past the last match, or still 1 if there was none. Only ESP lines after that
                     ' point are processed.
-                    txtFoundPos = InStr(txtStartPos, RichTextBox1.Text, vbLf & hostname & ": " & hostername, CompareMethod.Binary)
+                    txtFoundPos = InStr(txtStartPos, RTB_ChatText.Text, vbLf & hostname & ": " & hostername, CompareMethod.Binary)
                     If txtFoundPos > 0 Then txtStartPos = txtFoundPos + 1
                 End While
 
@@ -106,28 +106,28 @@ Partial Public Class Form1
                 Dim ESPFROMMsgTypeName As String
                 Dim ColonPos As Integer
 
-                Do While txtStartPos < RichTextBox1.TextLength And txtStartPos > 0
+                Do While txtStartPos < RTB_ChatText.TextLength And txtStartPos > 0
                     '----------------------------------------------------------------
                     ' GRAB THE DapiESP FROM NAME
                     '----------------------------------------------------------------
-                    txtFoundPos = InStr(txtStartPos, RichTextBox1.Text, vbLf & "ESP from ", CompareMethod.Binary)
+                    txtFoundPos = InStr(txtStartPos, RTB_ChatText.Text, vbLf & "ESP from ", CompareMethod.Binary)
                     If txtFoundPos > 0 Then
                         ' Step past the line feed so txtFoundPos points at "ESP from ". Adding 9
                         ' skips that prefix. For example, a line feed at 10 gives 11 here, and the
                         ' name starts at 20.
                         txtFoundPos += 1
-                        ColonPos = InStr(txtFoundPos, RichTextBox1.Text, ": ", CompareMethod.Binary)
+                        ColonPos = InStr(txtFoundPos, RTB_ChatText.Text, ": ", CompareMethod.Binary)
                         ' With no ": " left, the name is taken to run to the end of the grabbed
                         ' text.
-                        If ColonPos < 1 Then ColonPos = RichTextBox1.TextLength
-                        ESPFROMname = Mid(RichTextBox1.Text, txtFoundPos + 9, ColonPos - (txtFoundPos + 9))
+                        If ColonPos < 1 Then ColonPos = RTB_ChatText.TextLength
+                        ESPFROMname = Mid(RTB_ChatText.Text, txtFoundPos + 9, ColonPos - (txtFoundPos + 9))
                         '----------------------------------------------------------------
                         ' GRAB THE DapiESP FROM MSGTYPE NAME
                         '----------------------------------------------------------------
                         ' With no line feed left, the message runs to the end of the grabbed text.
-                        txtStartPos = InStr(ColonPos, RichTextBox1.Text, vbLf, CompareMethod.Binary)
-                        If txtStartPos = 0 Then txtStartPos = RichTextBox1.TextLength + 1
-                        ESPFROMMsgTypeName = Mid(RichTextBox1.Text, ColonPos + 2, Math.Max(0, txtStartPos - (ColonPos + 2)))
+                        txtStartPos = InStr(ColonPos, RTB_ChatText.Text, vbLf, CompareMethod.Binary)
+                        If txtStartPos = 0 Then txtStartPos = RTB_ChatText.TextLength + 1
+                        ESPFROMMsgTypeName = Mid(RTB_ChatText.Text, ColonPos + 2, Math.Max(0, txtStartPos - (ColonPos + 2)))
 
                         '----------------------------------------------------------------
                         ' GRAB AVIE CARD IF REG WAS SUBMITTED
@@ -142,7 +142,7 @@ Partial Public Class Form1
                             ' announcement text must match the wording spoken in
                             ' Button_DeletePlayer_Click, or deleted players come back on the next
                             ' grab.
-                            If LB_AllPlayers.Items.IndexOf(ESPFROMname) = -1 And InStr(ColonPos, RichTextBox1.Text, vbLf & hostname & ": " & ESPFROMname & " has been removed from the list", CompareMethod.Binary) = 0 Then
+                            If LB_AllPlayers.Items.IndexOf(ESPFROMname) = -1 And InStr(ColonPos, RTB_ChatText.Text, vbLf & hostname & ": " & ESPFROMname & " has been removed from the list", CompareMethod.Binary) = 0 Then
                                 LB_AllPlayers.Items.Add(ESPFROMname)
                                 ' Players already called this round are registered but not queued
                                 ' again.

@@ -49,19 +49,19 @@ Partial Public Class Form1
         ' when VZones is gone or the inner wait times out.
         While hostname = "Unknown" And LoopCount = 0 And Diff.TotalSeconds < 10
 
-            RichTextBox1.Clear()
+            RTB_ChatText.Clear()
             ' The buffer is filled with Chr(0) characters, and its length is passed as the size
             ' DapiGetText may fill.
             Buffer = (New String((Chr(0)), 32678))
-            RichTextBox1.Text = DapiGetText(CStr(Buffer), Len(Buffer), 5000)
+            RTB_ChatText.Text = DapiGetText(CStr(Buffer), Len(Buffer), 5000)
             ' Fewer than 5 characters is treated as no chat text received yet, so the read is
             ' retried.
-            While RichTextBox1.TextLength < 5 And LoopCount = 0
+            While RTB_ChatText.TextLength < 5 And LoopCount = 0
                 If Not DapiIsVZThere() Then
                     MsgBox("VZones is not running")
                     LoopCount = 1
                 Else
-                    RichTextBox1.Text = DapiGetText(CStr(Buffer), Len(Buffer), 5000)
+                    RTB_ChatText.Text = DapiGetText(CStr(Buffer), Len(Buffer), 5000)
                 End If
                 HostSearchEnd = Now()
                 Diff = HostSearchEnd.Subtract(HostSearchStart)
@@ -78,14 +78,14 @@ Partial Public Class Form1
                 ' The hoster name was just spoken by this program, so its own chat echo reads
                 ' "<host>: <hostername>". The host's name is the text between the newline before
                 ' the last occurrence and the following ": ".
-                HostFirstOcur = InStr(1, RichTextBox1.Text, hostername)
+                HostFirstOcur = InStr(1, RTB_ChatText.Text, hostername)
                 If HostFirstOcur > 0 Then
                     HostPreviousOcurf = 0
                     HostNewOcurf = 1
                     ' When this loop ends, HostFirstOcur holds the last occurrence and
                     ' HostPreviousOcurf the one before it, or 0 if there is only one.
                     While HostNewOcurf > 0
-                        HostNewOcurf = InStr(HostFirstOcur + 1, RichTextBox1.Text, hostername)
+                        HostNewOcurf = InStr(HostFirstOcur + 1, RTB_ChatText.Text, hostername)
                         If HostNewOcurf > 0 Then
                             HostPreviousOcurf = HostFirstOcur
                             HostFirstOcur = HostNewOcurf
@@ -97,14 +97,14 @@ Partial Public Class Form1
                     ' line; with none before it, the echo is the first line. With no newline after
                     ' it, the echoed line runs to the end of the text.
                     While AfterSlot < HostFirstOcur
-                        AfterSlot = InStr(HostPreviousOcurf + 1, RichTextBox1.Text, Chr(10))
-                        If AfterSlot = 0 Then AfterSlot = RichTextBox1.TextLength + 1
+                        AfterSlot = InStr(HostPreviousOcurf + 1, RTB_ChatText.Text, Chr(10))
+                        If AfterSlot = 0 Then AfterSlot = RTB_ChatText.TextLength + 1
                         If AfterSlot < HostFirstOcur Then
                             HostPreviousOcurf = AfterSlot
                         End If
                     End While
-                    AfterSlot = InStr(HostPreviousOcurf + 1, RichTextBox1.Text, ": ")
-                    hostname = Mid(RichTextBox1.Text, HostPreviousOcurf + 1, AfterSlot - HostPreviousOcurf - 1)
+                    AfterSlot = InStr(HostPreviousOcurf + 1, RTB_ChatText.Text, ": ")
+                    hostname = Mid(RTB_ChatText.Text, HostPreviousOcurf + 1, AfterSlot - HostPreviousOcurf - 1)
 
                 End If
             End If
@@ -226,10 +226,10 @@ Partial Public Class Form1
         SayMacro(9)
     End Sub
 
-    Private Sub NumericUpDown2_ValueChanged(sender As Object, e As EventArgs) Handles NumericUpDown2.ValueChanged
-        Dim i As Integer = Convert.ToInt32(NumericUpDown2.Value)
+    Private Sub NUD_MacroNo_ValueChanged(sender As Object, e As EventArgs) Handles NUD_MacroNo.ValueChanged
+        Dim i As Integer = Convert.ToInt32(NUD_MacroNo.Value)
         ' The control's value is used directly as the MacroArray index.
-        RichTextBox2.Text = CStr(MacroArray.GetValue(i))
+        RTB_Macro.Text = CStr(MacroArray.GetValue(i))
         GroupBox_Macro.Text = "Macro " & i
 
     End Sub
@@ -241,7 +241,7 @@ Partial Public Class Form1
         End If
         GB_TieBreaker.BringToFront()
         GB_TieBreaker.Enabled = True
-        CheckedListBox1.Items.Clear()
+        CLB_TieBreaker.Items.Clear()
         Dim i As Integer
         ' If both points buttons are enabled, TBAN keeps its previous value.
         If Not Button_pointsday.Enabled Then
@@ -252,7 +252,7 @@ Partial Public Class Form1
         For i = 0 To TBArray(TBAN).Length - 1
             If Not TBArray(TBAN).GetValue(i) = Nothing Then
                 ' The "number - name" format must match the lookup in Button_GetNumbers_Click.
-                CheckedListBox1.Items.Add(CStr(TBArray2(TBAN).GetValue(i)) & " - " + TBArray(TBAN).GetValue(i))
+                CLB_TieBreaker.Items.Add(CStr(TBArray2(TBAN).GetValue(i)) & " - " + TBArray(TBAN).GetValue(i))
             End If
         Next
         Button_TieBreaker.Enabled = True
@@ -270,7 +270,7 @@ Partial Public Class Form1
     End Sub
 
     Private Sub Button_StartTie_Click(sender As Object, e As EventArgs) Handles Button_StartTie.Click
-        CheckedListBox1.ClearSelected()
+        CLB_TieBreaker.ClearSelected()
         GB_TieBreaker.Enabled = False
         Button_StartTie.Enabled = False
         ' All four pick arrays are cleared so nothing carries over from the previous round.
@@ -292,7 +292,7 @@ Partial Public Class Form1
         GB_TieBreaker.Enabled = True
         Button_ListWhoCanAnswer.Enabled = True
         Button_NeedsToAnswer.Enabled = True
-        CheckedListBox1.Enabled = False
+        CLB_TieBreaker.Enabled = False
 
         ' Passing 1 skips the "End Of List" line but still waits the interval.
         WhoCan(1)
@@ -316,9 +316,9 @@ Partial Public Class Form1
         Array.Clear(GetText, 0, GetText.Length)
         Array.Clear(GetTextPick, 0, GetTextPick.Length)
         Dim Buffer As Object = (New String((Chr(0)), 32678))
-        RichTextBox1.Text = DapiGetText(CStr(Buffer), Len(Buffer), 1500)
+        RTB_ChatText.Text = DapiGetText(CStr(Buffer), Len(Buffer), 1500)
 
-        If RichTextBox1.TextLength < 5 Then
+        If RTB_ChatText.TextLength < 5 Then
             MsgBox("DapiTimeOut... Please Try again")
             GB_TieBreaker.Enabled = True
             Exit Sub
@@ -328,11 +328,11 @@ Partial Public Class Form1
         ' Only ESPs sent after the last time the host posted the prompt are counted, so picks from
         ' earlier rounds are ignored. This text must match the prompt spoken in
         ' Button_StartTie_Click exactly. If no prompt is found, the whole chat text is scanned.
-        FirstOcur = InStr(1, RichTextBox1.Text, Chr(10) & hostname & ": Please ESP " & hostname & " a Number from 1 to 100 now")
+        FirstOcur = InStr(1, RTB_ChatText.Text, Chr(10) & hostname & ": Please ESP " & hostname & " a Number from 1 to 100 now")
         NewStart = FirstOcur + 1
         If FirstOcur > 0 Then
             While FirstOcur > 0
-                FirstOcur = InStr(NewStart, RichTextBox1.Text, Chr(10) & hostname & ": Please ESP " & hostname & " a Number from 1 to 100 now")
+                FirstOcur = InStr(NewStart, RTB_ChatText.Text, Chr(10) & hostname & ": Please ESP " & hostname & " a Number from 1 to 100 now")
                 If FirstOcur > 0 Then
                     NewStart = FirstOcur + 1
                 End If
@@ -346,20 +346,20 @@ Partial Public Class Form1
         Dim Q1 As String
         Dim Q2 As String
         Dim NumericGuess As Integer
-        While NewStart < RichTextBox1.TextLength And NewStart > 0
-            i = InStr(NewStart, RichTextBox1.Text, Chr(10) & "ESP from ")
+        While NewStart < RTB_ChatText.TextLength And NewStart > 0
+            i = InStr(NewStart, RTB_ChatText.Text, Chr(10) & "ESP from ")
             If i > 0 Then
                 i = i + 1
-                ColonPos = InStr(i, RichTextBox1.Text, ": ")
-                If ColonPos < 1 Then ColonPos = RichTextBox1.TextLength
+                ColonPos = InStr(i, RTB_ChatText.Text, ": ")
+                If ColonPos < 1 Then ColonPos = RTB_ChatText.TextLength
                 ' "ESP from " is 9 characters long, so the name starts at i + 9. For the line "ESP
                 ' from Bob: 42" this gives Avatar = "Bob".
-                Avatar = Mid(RichTextBox1.Text, i + 9, ColonPos - i - 9)
+                Avatar = Mid(RTB_ChatText.Text, i + 9, ColonPos - i - 9)
                 ' This moves NewStart to the end of this ESP line. When no further newline exists
                 ' the line runs to the end of the text, and NewStart past it ends the outer loop.
-                NewStart = InStr(ColonPos, RichTextBox1.Text, Chr(10))
-                If NewStart = 0 Then NewStart = RichTextBox1.TextLength + 1
-                Q2 = Mid(RichTextBox1.Text, ColonPos + 2, Math.Max(0, NewStart - ColonPos - 2))
+                NewStart = InStr(ColonPos, RTB_ChatText.Text, Chr(10))
+                If NewStart = 0 Then NewStart = RTB_ChatText.TextLength + 1
+                Q2 = Mid(RTB_ChatText.Text, ColonPos + 2, Math.Max(0, NewStart - ColonPos - 2))
                 ' Non-digits are stripped, so "4x2" becomes 42. Only results from 1 to 100 are
                 ' kept: text with no digits gives 0, and a number too long for an Integer counts
                 ' as 101, so both are dropped.
@@ -387,22 +387,22 @@ Partial Public Class Form1
                 If Not Array.IndexOf(TBArray(TBAN), Avatar) = -1 Then
                     i = Array.IndexOf(TBArray(TBAN), Avatar)
                     Q1 = CStr(TBArray2(TBAN).GetValue(i))
-                    i = CheckedListBox1.Items.IndexOf(Q1 & " - " + TBArray(TBAN).GetValue(i))
-                    If CheckedListBox1.GetItemCheckState(i) = CheckState.Checked Then
+                    i = CLB_TieBreaker.Items.IndexOf(Q1 & " - " + TBArray(TBAN).GetValue(i))
+                    If CLB_TieBreaker.GetItemCheckState(i) = CheckState.Checked Then
                         FirstOcur = 1
                     End If
                 End If
                 ' With nothing checked in the list, every sender is eligible. Otherwise only
                 ' avatars whose "number - name" entry is checked are eligible.
-                If CheckedListBox1.CheckedItems.Count = 0 Then
+                If CLB_TieBreaker.CheckedItems.Count = 0 Then
                     FirstOcur = 1
                 End If
                 If FirstOcur = 1 Then
 
-                    ' RichTextBox1 is reused here to hold the pick as text, which replaces the
+                    ' RTB_ChatText is reused here to hold the pick as text, which replaces the
                     ' chat text read above.
                     FirstOcur = Array.IndexOf(RoundNames, Avatar)
-                    RichTextBox1.Text = CStr(GetTextPick.GetValue(NewStart))
+                    RTB_ChatText.Text = CStr(GetTextPick.GetValue(NewStart))
                     If Not FirstOcur = -1 Then
                         ' A resent identical number produces no reply. A different number is only
                         ' taken if no one holds it yet; otherwise the earlier number stands.
@@ -410,10 +410,10 @@ Partial Public Class Form1
                             PicsStart = Now()
                             If Not Array.IndexOf(RoundPick, GetTextPick.GetValue(NewStart)) = -1 Then
                                 TB_Temp.Text = CStr(RoundPick.GetValue(FirstOcur))
-                                DapiESP(Avatar, "Your New Pick of " & RichTextBox1.Text & " Has Already been sent in, Your Number is still " & TB_Temp.Text, 5000)
+                                DapiESP(Avatar, "Your New Pick of " & RTB_ChatText.Text & " Has Already been sent in, Your Number is still " & TB_Temp.Text, 5000)
                             Else
                                 RoundPick.SetValue(GetTextPick.GetValue(NewStart), FirstOcur)
-                                DapiESP(Avatar, "Your Pick has been change to " & RichTextBox1.Text, 5000)
+                                DapiESP(Avatar, "Your Pick has been change to " & RTB_ChatText.Text, 5000)
                             End If
                             PicsEnd = Now()
                             Diff = PicsEnd.Subtract(PicsStart)
@@ -427,12 +427,12 @@ Partial Public Class Form1
                         ' Each number may be held by only one avatar. The first avatar to send it
                         ' in keeps it.
                         If Array.IndexOf(RoundPick, GetTextPick.GetValue(NewStart)) > -1 Then
-                            DapiESP(Avatar, "Your Pick of " & RichTextBox1.Text & " Has Already been sent in, Please pick again", 5000)
+                            DapiESP(Avatar, "Your Pick of " & RTB_ChatText.Text & " Has Already been sent in, Please pick again", 5000)
                         Else
                             FirstOcur = Array.IndexOf(RoundNames, Nothing)
                             RoundPick.SetValue(GetTextPick.GetValue(NewStart), FirstOcur)
                             RoundNames.SetValue(Avatar, FirstOcur)
-                            DapiESP(Avatar, "Your Pick of " & RichTextBox1.Text & " Has been Accepted", 5000)
+                            DapiESP(Avatar, "Your Pick of " & RTB_ChatText.Text & " Has been Accepted", 5000)
                         End If
                         PicsEnd = Now()
                         Diff = PicsEnd.Subtract(PicsStart)
@@ -528,12 +528,12 @@ Partial Public Class Form1
                 ' looking up the name in RoundNames.
                 j = Array.IndexOf(RoundNames, GetText.GetValue(NewStart))
                 TB_Temp.Text = CStr(RoundPick.GetValue(j))
-                RichTextBox1.Text = CStr(GetTextPick.GetValue(NewStart))
+                RTB_ChatText.Text = CStr(GetTextPick.GetValue(NewStart))
                 PickStart = Now()
                 If GetTextPick.GetValue(NewStart) = 0 Then
                     DapiSpeak(GetText.GetValue(NewStart) + " Got it Spot On WTG !!", 5000)
                 Else
-                    DapiSpeak(GetText.GetValue(NewStart) + " Was '" + RichTextBox1.Text + "' Away, with a guess of " + TB_Temp.Text, 5000)
+                    DapiSpeak(GetText.GetValue(NewStart) + " Was '" + RTB_ChatText.Text + "' Away, with a guess of " + TB_Temp.Text, 5000)
                 End If
                 PickEnd = Now()
                 Diff = PickEnd.Subtract(PickStart)
@@ -556,14 +556,14 @@ Partial Public Class Form1
 
     End Sub
 
-    Private Sub CheckedListBox1_SelectedIndexChanged(sender As Object, e As EventArgs) Handles CheckedListBox1.SelectedIndexChanged
-        If CheckedListBox1.SelectedIndex > -1 Then
+    Private Sub CLB_TieBreaker_SelectedIndexChanged(sender As Object, e As EventArgs) Handles CLB_TieBreaker.SelectedIndexChanged
+        If CLB_TieBreaker.SelectedIndex > -1 Then
             ' Selecting an item toggles its check mark, so a single click is enough to check or
             ' uncheck it.
-            If CheckedListBox1.GetItemCheckState(CheckedListBox1.SelectedIndex) = CheckState.Checked Then
-                CheckedListBox1.SetItemChecked(CheckedListBox1.SelectedIndex, False)
+            If CLB_TieBreaker.GetItemCheckState(CLB_TieBreaker.SelectedIndex) = CheckState.Checked Then
+                CLB_TieBreaker.SetItemChecked(CLB_TieBreaker.SelectedIndex, False)
             Else
-                CheckedListBox1.SetItemChecked(CheckedListBox1.SelectedIndex, True)
+                CLB_TieBreaker.SetItemChecked(CLB_TieBreaker.SelectedIndex, True)
             End If
         End If
     End Sub
@@ -574,7 +574,7 @@ Partial Public Class Form1
         GB_TieBreaker.Enabled = False
         Dim j As Integer
         Dim Diff As TimeSpan
-        If CheckedListBox1.CheckedItems.Count > 0 Then
+        If CLB_TieBreaker.CheckedItems.Count > 0 Then
             WhoCanStart = Now()
             DapiSpeak("Only The Following People May Answer", 5000)
             WhoCanEnd = Now()
@@ -584,10 +584,10 @@ Partial Public Class Form1
                 Diff = WhoCanEnd.Subtract(WhoCanStart)
             End While
 
-            While j < CheckedListBox1.Items.Count
-                If CheckedListBox1.GetItemCheckState(j) = CheckState.Checked Then
+            While j < CLB_TieBreaker.Items.Count
+                If CLB_TieBreaker.GetItemCheckState(j) = CheckState.Checked Then
                     WhoCanStart = Now()
-                    DapiSpeak(ReturnAvieName(CStr(CheckedListBox1.Items.Item(j))), 5000)
+                    DapiSpeak(ReturnAvieName(CStr(CLB_TieBreaker.Items.Item(j))), 5000)
                     WhoCanEnd = Now()
                     Diff = WhoCanEnd.Subtract(WhoCanStart)
                     While Diff.TotalMilliseconds < interval
@@ -627,7 +627,7 @@ Partial Public Class Form1
         GB_TieBreaker.Enabled = False
         Dim j As Integer
         Dim k As Integer
-        If CheckedListBox1.CheckedItems.Count > 0 Then
+        If CLB_TieBreaker.CheckedItems.Count > 0 Then
             NeedsToAnswerStart = Now()
             Dim Diff As TimeSpan
             DapiSpeak("Checking Who Still needs to Send in a Number", 5000)
@@ -638,14 +638,14 @@ Partial Public Class Form1
                 Diff = NeedsToAnswerEnd.Subtract(NeedsToAnswerStart)
             End While
 
-            While j < CheckedListBox1.Items.Count
-                If CheckedListBox1.GetItemCheckState(j) = CheckState.Checked Then
+            While j < CLB_TieBreaker.Items.Count
+                If CLB_TieBreaker.GetItemCheckState(j) = CheckState.Checked Then
                     ' A checked avatar with no entry in RoundNames has not had a number accepted
                     ' yet.
-                    If Array.IndexOf(RoundNames, ReturnAvieName(CStr(CheckedListBox1.Items.Item(j)))) = -1 Then
+                    If Array.IndexOf(RoundNames, ReturnAvieName(CStr(CLB_TieBreaker.Items.Item(j)))) = -1 Then
                         k = 1
                         NeedsToAnswerStart = Now()
-                        DapiSpeak(ReturnAvieName(CStr(CheckedListBox1.Items.Item(j))), 5000)
+                        DapiSpeak(ReturnAvieName(CStr(CLB_TieBreaker.Items.Item(j))), 5000)
                         NeedsToAnswerEnd = Now()
                         Diff = NeedsToAnswerEnd.Subtract(NeedsToAnswerStart)
                         While Diff.TotalMilliseconds < interval

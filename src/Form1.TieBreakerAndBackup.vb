@@ -12,7 +12,7 @@ Partial Public Class Form1
         Button_ListWhoCanAnswer.Enabled = False
         Button_GetNumbers.Enabled = False
         Button_NeedsToAnswer.Enabled = False
-        CheckedListBox1.Enabled = True
+        CLB_TieBreaker.Enabled = True
         Button_StartTie.Enabled = True
     End Sub
 
@@ -20,19 +20,19 @@ Partial Public Class Form1
         WhoCan(0)
     End Sub
 
-    Private Sub MenuItem1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MenuItem1.Click
+    Private Sub MI_ESPNeedsToPick_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MI_ESPNeedsToPick.Click
         Button_GetNumbers.PerformClick()
         GB_TieBreaker.Enabled = False
         Dim x As Integer
         Dim NoOne As Integer
-        If CheckedListBox1.CheckedItems.Count > 0 Then
-            While x < CheckedListBox1.Items.Count
-                If CheckedListBox1.GetItemCheckState(x) = CheckState.Checked Then
-                    If Array.IndexOf(RoundNames, ReturnAvieName(CheckedListBox1.Items(x))) = -1 Then
+        If CLB_TieBreaker.CheckedItems.Count > 0 Then
+            While x < CLB_TieBreaker.Items.Count
+                If CLB_TieBreaker.GetItemCheckState(x) = CheckState.Checked Then
+                    If Array.IndexOf(RoundNames, ReturnAvieName(CLB_TieBreaker.Items(x))) = -1 Then
                         NoOne = 1
                         now1 = Now()
                         Dim elapsed As TimeSpan
-                        DapiESP(ReturnAvieName(CheckedListBox1.Items(x)), "TieBreaker - Please ESP me a Number between 1 & 100", 5000)
+                        DapiESP(ReturnAvieName(CLB_TieBreaker.Items(x)), "TieBreaker - Please ESP me a Number between 1 & 100", 5000)
                         now2 = Now()
                         elapsed = now2.Subtract(now1)
                         Do Until elapsed.TotalMilliseconds >= interval
@@ -67,7 +67,7 @@ Partial Public Class Form1
         Dim x As Integer
         Dim avister As String
         Dim NoOne As Integer
-        If CheckedListBox1.CheckedItems.Count > 0 Then
+        If CLB_TieBreaker.CheckedItems.Count > 0 Then
             now1 = Now()
             Dim elapsed As TimeSpan
             DapiSpeak("Checking Who Hasn't Sent in a Number & AutoGenerating", 5000)
@@ -77,9 +77,9 @@ Partial Public Class Form1
                 now2 = Now()
                 elapsed = now2.Subtract(now1)
             Loop
-            While x < CheckedListBox1.Items.Count
-                If CheckedListBox1.GetItemCheckState(x) = CheckState.Checked Then
-                    avister = ReturnAvieName(CheckedListBox1.Items(x))
+            While x < CLB_TieBreaker.Items.Count
+                If CLB_TieBreaker.GetItemCheckState(x) = CheckState.Checked Then
+                    avister = ReturnAvieName(CLB_TieBreaker.Items(x))
                     If Array.IndexOf(RoundNames, avister) = -1 Then
                         NoOne = 1
                         now1 = Now()

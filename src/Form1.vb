@@ -29,7 +29,7 @@ Partial Public Class Form1
     Friend WithEvents MI_Start As System.Windows.Forms.MenuItem
     Friend WithEvents MI_Recover As System.Windows.Forms.MenuItem
     Friend WithEvents MenuItem5 As System.Windows.Forms.MenuItem
-    Friend WithEvents CheckedListBox1 As System.Windows.Forms.CheckedListBox
+    Friend WithEvents CLB_TieBreaker As System.Windows.Forms.CheckedListBox
     Friend WithEvents MI_exit As System.Windows.Forms.MenuItem
     Friend WithEvents MenuItem8 As System.Windows.Forms.MenuItem
     Friend WithEvents Button_PickNumber As System.Windows.Forms.Button
@@ -44,7 +44,7 @@ Partial Public Class Form1
     Friend WithEvents RTB_TieBreaker As System.Windows.Forms.RichTextBox
     Friend WithEvents GB_NormalSize As System.Windows.Forms.GroupBox
     Friend WithEvents MI_EditSettings As System.Windows.Forms.MenuItem
-    Friend WithEvents MenuItem1 As System.Windows.Forms.MenuItem
+    Friend WithEvents MI_ESPNeedsToPick As System.Windows.Forms.MenuItem
     Friend WithEvents CB_AlwaysOnTop As System.Windows.Forms.CheckBox
     Friend WithEvents Button_TieBreaker As System.Windows.Forms.Button
     Friend WithEvents Button_GetRegs As System.Windows.Forms.Button
@@ -52,11 +52,11 @@ Partial Public Class Form1
     Friend WithEvents Label_Round As System.Windows.Forms.Label
     Friend WithEvents Button_macro7 As System.Windows.Forms.Button
     Friend WithEvents Button_macro6 As System.Windows.Forms.Button
-    Friend WithEvents NumericUpDown2 As System.Windows.Forms.NumericUpDown
-    Friend WithEvents CheckBox1 As System.Windows.Forms.CheckBox
-    Friend WithEvents TextBox3 As System.Windows.Forms.TextBox
+    Friend WithEvents NUD_MacroNo As System.Windows.Forms.NumericUpDown
+    Friend WithEvents CB_ESPMacro As System.Windows.Forms.CheckBox
+    Friend WithEvents TB_ESPMacroTo As System.Windows.Forms.TextBox
     Friend WithEvents CM_DPWinners As System.Windows.Forms.ContextMenu
-    Friend WithEvents RichTextBox2 As System.Windows.Forms.RichTextBox
+    Friend WithEvents RTB_Macro As System.Windows.Forms.RichTextBox
     Friend WithEvents MI_ListAllDPs As System.Windows.Forms.MenuItem
     Friend WithEvents CB_BackupFail As System.Windows.Forms.CheckBox
     Friend WithEvents Button_Start As System.Windows.Forms.Button
@@ -83,7 +83,7 @@ Partial Public Class Form1
     Friend WithEvents ColumnHeader23 As System.Windows.Forms.ColumnHeader
     Friend WithEvents ColumnHeader24 As System.Windows.Forms.ColumnHeader
     Friend WithEvents Button_macro1 As System.Windows.Forms.Button
-    Friend WithEvents RichTextBox1 As System.Windows.Forms.RichTextBox
+    Friend WithEvents RTB_ChatText As System.Windows.Forms.RichTextBox
     Friend WithEvents GroupBox_Macro As System.Windows.Forms.GroupBox
     Friend WithEvents RTB_Settings As System.Windows.Forms.RichTextBox
     Friend WithEvents RTB_FileTemp As System.Windows.Forms.RichTextBox

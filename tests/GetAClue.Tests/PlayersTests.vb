@@ -58,13 +58,13 @@ Public Class PlayersTests
     Public Sub MacrosSayEachLineOrEspItToTheNameGiven()
         Play(Sub(host)
                  host.MI_EditMacros.PerformClick()
-                 host.NumericUpDown2.Value = 7
-                 host.RichTextBox2.Text = "Hello" & vbLf & vbLf & "Rules are simple" & vbLf
+                 host.NUD_MacroNo.Value = 7
+                 host.RTB_Macro.Text = "Hello" & vbLf & vbLf & "Rules are simple" & vbLf
                  host.Button_SaveMacros.PerformClick()
                  host.Button_MacroExit.PerformClick()
                  Assert.Equal("Host: Hello" & vbLf & "Host: Rules are simple" & vbLf, Said(Sub() host.Button_macro7.PerformClick()))
-                 host.CheckBox1.Checked = True
-                 host.TextBox3.Text = "Alice"
+                 host.CB_ESPMacro.Checked = True
+                 host.TB_ESPMacroTo.Text = "Alice"
                  Assert.Equal("ESP to Alice: Hello" & vbLf & "ESP to Alice: Rules are simple" & vbLf, Said(Sub() host.Button_macro7.PerformClick()))
                  Assert.Equal("ESP to Alice: Macro 1" & vbLf, Said(Sub() host.Button_macro1.PerformClick()))
              End Sub)

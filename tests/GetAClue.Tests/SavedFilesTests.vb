@@ -32,15 +32,15 @@ Public Class SavedFilesTests
     Public Sub MacroLinesAreSavedAndSaidAfterTheNextStart()
         Play(Sub(host)
                  host.MI_EditMacros.PerformClick()
-                 host.NumericUpDown2.Value = 3
-                 host.RichTextBox2.Text = "Welcome all" & vbLf & "Good luck"
+                 host.NUD_MacroNo.Value = 3
+                 host.RTB_Macro.Text = "Welcome all" & vbLf & "Good luck"
                  host.Button_SaveMacros.PerformClick()
                  host.Button_MacroExit.PerformClick()
                  Assert.Contains("@~@3@~@Welcome all" & vbLf & "Good luck@~@4@~@", File.ReadAllText("GetAClueHost.file"))
              End Sub)
         OnUi(Sub() Reopen(Sub(again)
-                              again.NumericUpDown2.Value = 3
-                              Assert.Equal("Welcome all" & vbLf & "Good luck", again.RichTextBox2.Text)
+                              again.NUD_MacroNo.Value = 3
+                              Assert.Equal("Welcome all" & vbLf & "Good luck", again.RTB_Macro.Text)
                               Assert.Equal("Host: Welcome all" & vbLf & "Host: Good luck" & vbLf, Said(Sub() again.Button_macro3.PerformClick()))
                           End Sub))
     End Sub

@@ -7,8 +7,8 @@ Public Class TieBreakerTests
         AddPoints(host, "Bob", 2)
         AddPoints(host, "Carl", 1)
         host.Button_TieBreaker.PerformClick()
-        For i As Integer = 0 To host.CheckedListBox1.Items.Count - 1
-            host.CheckedListBox1.SetItemChecked(i, ticked.Contains(CStr(host.CheckedListBox1.Items(i)).Substring(4)))
+        For i As Integer = 0 To host.CLB_TieBreaker.Items.Count - 1
+            host.CLB_TieBreaker.SetItemChecked(i, ticked.Contains(CStr(host.CLB_TieBreaker.Items(i)).Substring(4)))
         Next
         host.Button_StartTie.PerformClick()
     End Sub
@@ -18,7 +18,7 @@ Public Class TieBreakerTests
         Play(Sub(host)
                  OpenTieBreaker(host)
                  Dim lines As String = Chat().Substring(Chat().IndexOf("Host: Starting New TieBreaker"))
-                 Assert.Equal({"3 - Alice", "2 - Bob", "1 - Carl"}, host.CheckedListBox1.Items.Cast(Of String))
+                 Assert.Equal({"3 - Alice", "2 - Bob", "1 - Carl"}, host.CLB_TieBreaker.Items.Cast(Of String))
                  Assert.Equal("Host: Starting New TieBreaker" & vbLf & "Host: Everyone May Answer" & vbLf & "Host: Please ESP Host a Number from 1 to 100 now" & vbLf, lines)
                  Say("ESP from Alice: 10", "ESP from Carl: 12345678901")
                  File.AppendAllText("vzchat.txt", "ESP from Bob: 90")
@@ -51,7 +51,7 @@ Public Class TieBreakerTests
                  Dim refused As String = "ESP to Bob: Your Pick of 10 Has Already been sent in, Please pick again" & vbLf
                  Assert.Equal(refused & "Host: Checking Who Still needs to Send in a Number" & vbLf & "Host: Bob" & vbLf & "Host:  ++ End Of List ++ " & vbLf,
                               Said(Sub() host.Button_NeedsToAnswer.PerformClick()))
-                 Assert.Equal(refused & "ESP to Bob: TieBreaker - Please ESP me a Number between 1 & 100" & vbLf, Said(Sub() host.MenuItem1.PerformClick()))
+                 Assert.Equal(refused & "ESP to Bob: TieBreaker - Please ESP me a Number between 1 & 100" & vbLf, Said(Sub() host.MI_ESPNeedsToPick.PerformClick()))
                  Say("ESP from Alice: 20", "ESP from Bob: 20")
                  lines = Said(Sub() host.Button_GetNumbers.PerformClick())
                  Assert.Equal("ESP to Alice: Your Pick has been change to 20" & vbLf & "ESP to Bob: Your Pick of 20 Has Already been sent in, Please pick again" & vbLf, lines)

@@ -169,8 +169,8 @@ Partial Public Class Form1
 
     End Sub
     Private Sub MI_ReSendBoard_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MI_ReSendBoard.Click
-        Dim testname As String
-        Dim testboard As String
+        Dim Avatar As String
+        Dim BoardRow As String
         Dim Conta1 As Integer
         Dim Conta2 As Integer
         Dim DiffTime As TimeSpan
@@ -178,18 +178,18 @@ Partial Public Class Form1
         ' The form stays disabled until all four messages and their pauses finish.
         Me.Enabled = False
         If LB_AllPlayers.SelectedIndex > -1 Then
-            testname = LB_AllPlayers.SelectedItem
+            Avatar = LB_AllPlayers.SelectedItem
             For Conta1 = 1 To 4
                 ' Each category is sent as its own message, with a comma after every item; this is
                 ' why edited names have their commas stripped.
-                testboard = "ñNewboard" & Conta1.ToString & "::"
+                BoardRow = "ñNewboard" & Conta1.ToString & "::"
                 For Conta2 = 0 To LV_GameBoard(Conta1).Items.Count - 1
-                    testboard = testboard & LV_GameBoard(Conta1).Items(Conta2).SubItems(0).Text & ","
+                    BoardRow = BoardRow & LV_GameBoard(Conta1).Items(Conta2).SubItems(0).Text & ","
                 Next
                 ' The pause is timed from before the send, so the send itself counts toward
                 ' interval.
                 PDate1 = Now
-                DapiESP(testname, testboard, 5000)
+                DapiESP(Avatar, BoardRow, 5000)
                 EDate1 = Now
                 DiffTime = EDate1.Subtract(PDate1)
                 Do While DiffTime.TotalMilliseconds < interval

@@ -836,19 +836,19 @@ Partial Public Class Form1
                 tspa8 = SayBoardEnd.Subtract(SayBoardStart)
             End While
 
-            Dim rx As String
+            Dim BoardRow As String
             Dim m As Integer
             Dim p As Integer
 
             For m = 1 To 4
                 ' Each row is sent as "ñNewboard", the row number, "::" and each entry followed by
                 ' a comma, e.g. "ñNewboard1::a,b,c,".
-                rx = "ñNewboard" & m.ToString() & "::"
+                BoardRow = "ñNewboard" & m.ToString() & "::"
                 For p = 0 To LV_GameBoard(m).Items.Count - 1
-                    rx = rx & LV_GameBoard(m).Items(p).SubItems(0).Text & ","
+                    BoardRow = BoardRow & LV_GameBoard(m).Items(p).SubItems(0).Text & ","
                 Next
                 SayBoardStart = Now()
-                DapiSpeak(rx, 5000)
+                DapiSpeak(BoardRow, 5000)
                 SayBoardEnd = Now()
                 tspa8 = SayBoardEnd.Subtract(SayBoardStart)
 

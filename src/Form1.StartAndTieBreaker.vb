@@ -343,8 +343,8 @@ Partial Public Class Form1
         Dim i As Integer
         Dim ColonPos As Integer
         Dim Slot As Integer
-        Dim Q1 As String
-        Dim Q2 As String
+        Dim Points As String
+        Dim Message As String
         Dim NumericGuess As Integer
         While NewStart < RTB_ChatText.TextLength And NewStart > 0
             i = InStr(NewStart, RTB_ChatText.Text, Chr(10) & "ESP from ")
@@ -359,11 +359,11 @@ Partial Public Class Form1
                 ' the line runs to the end of the text, and NewStart past it ends the outer loop.
                 NewStart = InStr(ColonPos, RTB_ChatText.Text, Chr(10))
                 If NewStart = 0 Then NewStart = RTB_ChatText.TextLength + 1
-                Q2 = Mid(RTB_ChatText.Text, ColonPos + 2, Math.Max(0, NewStart - ColonPos - 2))
+                Message = Mid(RTB_ChatText.Text, ColonPos + 2, Math.Max(0, NewStart - ColonPos - 2))
                 ' Non-digits are stripped, so "4x2" becomes 42. Only results from 1 to 100 are
                 ' kept: text with no digits gives 0, and a number too long for an Integer counts
                 ' as 101, so both are dropped.
-                NumericGuess = CInt(Math.Min(Val(MakeNumber(Q2)), 101))
+                NumericGuess = CInt(Math.Min(Val(MakeNumber(Message)), 101))
                 If NumericGuess > 0 And NumericGuess < 101 Then
                     ' A repeated ESP from the same avatar overwrites that avatar's slot, so only
                     ' the last number each avatar sent in this text is used.
@@ -386,8 +386,8 @@ Partial Public Class Form1
                 FirstOcur = 0
                 If Not Array.IndexOf(TBArray(TBAN), Avatar) = -1 Then
                     i = Array.IndexOf(TBArray(TBAN), Avatar)
-                    Q1 = CStr(TBArray2(TBAN).GetValue(i))
-                    i = CLB_TieBreaker.Items.IndexOf(Q1 & " - " + TBArray(TBAN).GetValue(i))
+                    Points = CStr(TBArray2(TBAN).GetValue(i))
+                    i = CLB_TieBreaker.Items.IndexOf(Points & " - " + TBArray(TBAN).GetValue(i))
                     If CLB_TieBreaker.GetItemCheckState(i) = CheckState.Checked Then
                         FirstOcur = 1
                     End If
@@ -487,7 +487,7 @@ Partial Public Class Form1
         Dim t As New Random
         Dim result As Integer
         Dim NewStart As Integer
-        Dim NewOcur As Integer
+        Dim Distance As Integer
         Dim Diff As TimeSpan
 
         Array.Clear(GetText, 0, GetText.Length)
@@ -509,10 +509,10 @@ Partial Public Class Form1
                 Dim j As Integer = CInt(RoundPick.GetValue(NewStart) - result)
                 ' This is the absolute distance. For a pick of 30 and a host number of 42 it gives
                 ' 12.
-                NewOcur = CInt(Math.Sqrt(j * j))
+                Distance = CInt(Math.Sqrt(j * j))
                 j = Array.IndexOf(GetText, Nothing)
                 GetText.SetValue(RoundNames.GetValue(NewStart), j)
-                GetTextPick.SetValue(NewOcur, j)
+                GetTextPick.SetValue(Distance, j)
             End If
             NewStart = NewStart + 1
         End While

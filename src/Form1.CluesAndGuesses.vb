@@ -1,10 +1,6 @@
 Partial Public Class Form1
     Inherits System.Windows.Forms.Form
 
-#Region " Shared Game State and Controls "
-
-#End Region
-
 #Region " FreeClue "
 
 

@@ -85,7 +85,4 @@ Partial Public Class Form1
     End Sub
 
 
-#Region "various in-program buttons"
-#End Region
-
 End Class

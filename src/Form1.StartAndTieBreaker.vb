@@ -1,9 +1,3 @@
-Imports GetAClue.DAPI
-Imports GetAClue.ImageForm
-Imports GetAClue.ImageGallery
-Imports GetAClue.Trivia
-Imports GetAClue.Hints
-
 Partial Public Class Form1
     Inherits System.Windows.Forms.Form
     ''' <summary>
